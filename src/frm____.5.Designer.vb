@@ -1,0 +1,70 @@
+Partial Class frm個別受付
+    Inherits PremiumKanri.frm受付系画面ベース
+
+    Friend WithEvents btnF08 As System.Windows.Forms.Button
+    Friend WithEvents btnF07 As System.Windows.Forms.Button
+    Friend WithEvents chkDecline As System.Windows.Forms.CheckBox
+
+    Friend WithEvents btnAcceptDate As ButtonCalendar
+
+    Friend WithEvents lblH_AcceptTerminal As LabelNoClear
+    Friend WithEvents pnlBankInfo As System.Windows.Forms.Panel
+    Friend WithEvents rdoSupplyWayBank As ImageRadioButton
+    Friend WithEvents pnlBank As System.Windows.Forms.Panel
+    Friend WithEvents txtAccountName As PremiumKanri.TextBoxKana
+    Friend WithEvents txtAccountNo As PremiumKanri.TextBoxNumber
+    Friend WithEvents lblBranchName As PremiumKanri.ReadonlyText
+    Friend WithEvents txtBranchNameNo As PremiumKanri.TextBoxNumber
+    Friend WithEvents lblBankName As PremiumKanri.ReadonlyText
+    Friend WithEvents rdoBankItem1 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoBankItem0 As System.Windows.Forms.RadioButton
+    Friend WithEvents lblH_AccountName As PremiumKanri.LabelNoClear
+    Friend WithEvents lblH_AccountNo As PremiumKanri.LabelNoClear
+    Friend WithEvents lblH_BranchName As PremiumKanri.LabelNoClear
+    Friend WithEvents lblH_BankName As PremiumKanri.LabelNoClear
+    Friend WithEvents lblH_BankItem As PremiumKanri.LabelNoClear
+    Friend WithEvents rdoSupplyWayCash As ImageRadioButton
+    Friend WithEvents rdoSupplyWayPostOffice As ImageRadioButton
+    Friend WithEvents pnlPostOffice As System.Windows.Forms.Panel
+    Friend WithEvents txtBookNo1 As PremiumKanri.TextBoxNumber
+    Friend WithEvents lblH_BookNo1 As PremiumKanri.LabelNoClear
+    Friend WithEvents txtBookNo0 As PremiumKanri.TextBoxNumber
+    Friend WithEvents lblH_BookNo0 As PremiumKanri.LabelNoClear
+    Friend WithEvents pnlCash As System.Windows.Forms.Panel
+    Friend WithEvents lblH_Cash As PremiumKanri.LabelNoClear
+    Friend WithEvents pnlRegistrantInfo As System.Windows.Forms.Panel
+    Friend WithEvents lblMoveAddress1 As PremiumKanri.ReadonlyText
+    Friend WithEvents lblMoveAddress0 As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_MoveAddress As PremiumKanri.LabelNoClear
+    Friend WithEvents lblDelete As PremiumKanri.ReadonlyText
+    Friend WithEvents lblDeleteCode As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_Delete As PremiumKanri.LabelNoClear
+    Friend WithEvents lblDeleteDate As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_DeleteDate As PremiumKanri.LabelNoClear
+    Friend WithEvents lblRegistrantDate As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_RegistrantDate As PremiumKanri.LabelNoClear
+    Friend WithEvents btnSearch As System.Windows.Forms.Button
+    Friend WithEvents btnAccept As System.Windows.Forms.Button
+    Friend WithEvents pnlFamilyInfo As System.Windows.Forms.Panel
+    Friend WithEvents btnFamilyInfoNarrow As System.Windows.Forms.Button
+    Friend WithEvents btnFamilyInfoWide As System.Windows.Forms.Button
+    Friend WithEvents lblH_FamilyInfo As PremiumKanri.LabelNoClear
+    Friend WithEvents pnlReason As System.Windows.Forms.Panel
+    Friend WithEvents lblH_Reason As PremiumKanri.LabelNoClear
+    Friend WithEvents cmbReason As System.Windows.Forms.ComboBox
+    Friend WithEvents txtPersonName As TextBox
+    Friend WithEvents txtBankNameNo As PremiumKanri.TextBoxNumber
+    Friend WithEvents lblAcceptPlace As PremiumKanri.ReadonlyText
+    Friend WithEvents lblAcceptTerminal As PremiumKanri.ReadonlyText
+    Friend WithEvents lblProgressDecline As Label
+    Friend WithEvents txtBookAccountName As PremiumKanri.TextBoxKana
+    Friend WithEvents lblH_BookAccountName As PremiumKanri.LabelNoClear
+    Friend WithEvents lblProgressRepayment As Label
+    Friend WithEvents lblH_AddItem As PremiumKanri.LabelNoClear
+    Friend WithEvents lblAddItem As PremiumKanri.ReadonlyText
+    Friend WithEvents cmbAddItem As System.Windows.Forms.ComboBox
+    Friend WithEvents lblDV As Label
+    Friend WithEvents pnlFamilyStateInfo As Panel
+    Friend WithEvents chkNotReach As CheckBox
+    Friend WithEvents lblReprintCount As PremiumKanri.ReadonlyText
+End Class
