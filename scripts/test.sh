@@ -1,15 +1,16 @@
 #!/usr/bin/env bash
 # Builds the program and its tests and runs every test against a fresh MariaDB loaded from the shipped
-# schema (a private server on port 3307, removed afterwards). Ends with the line "N passed, N failed".
+# schema (a private server on port 3307, or PREMIUMKANRI_TEST_PORT, removed afterwards). Ends with the line "N passed, N failed".
 set -e
 cd "$(dirname "$0")/.."
 . scripts/db.sh
+port=${PREMIUMKANRI_TEST_PORT:-3307}
 dir=$(mktemp -d)
 trap 'kill $(cat "$dir/mysqld.pid" 2>/dev/null) 2>/dev/null; rm -rf "$dir"' EXIT
-db_server 3307 "$dir"
-db_load 3307 src/Database/schema.sql
+db_server "$port" "$dir"
+db_load "$port" src/Database/schema.sql
 dotnet build tests/PremiumKanri.Tests.vbproj -v q -nologo | grep -E "error|rror\(s\)" || true
-sed "s/^DB_Port=.*/DB_Port=3307/" src/PremiumKanri.ini > "$dir/test.ini"
+sed "s/^DB_Port=.*/DB_Port=$port/" src/PremiumKanri.ini > "$dir/test.ini"
 export MONO_IOMAP=all PREMIUMKANRI_INI="$dir/test.ini"
 runner="$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 xvfb-run -a mono "$runner" tests/bin/Debug/net48/PremiumKanri.Tests.dll -parallel none -noappdomain -xml "$dir/result.xml" || true
