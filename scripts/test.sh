@@ -9,15 +9,13 @@ dir=$(mktemp -d)
 trap 'kill $(cat "$dir/mysqld.pid" 2>/dev/null) 2>/dev/null; rm -rf "$dir"' EXIT
 db_server "$port" "$dir"
 db_load "$port" src/Database/schema.sql
-dotnet build tests/PremiumKanri.Tests.vbproj -v q -nologo | grep -E "error|rror\(s\)" || true
+dotnet build tests/PremiumKanri.Tests.vbproj -v q -nologo -clp:ErrorsOnly
 sed "s/^DB_Port=.*/DB_Port=$port/" src/PremiumKanri.ini > "$dir/test.ini"
 export MONO_IOMAP=all PREMIUMKANRI_INI="$dir/test.ini"
 runner="$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 xvfb-run -a mono "$runner" tests/bin/Debug/net48/PremiumKanri.Tests.dll -parallel none -noappdomain -xml "$dir/result.xml" || true
-total=$(grep -o 'total="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)
-failed=$(grep -o 'failed="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)
-errors=$(grep -o 'errors="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)
-skipped=$(grep -o 'skipped="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)
-failed=$((failed + errors))
-echo "$((total - failed - skipped)) passed, $failed failed"
-[ "$total" -gt 0 ] && [ "$failed" -eq 0 ]
+count() { grep -o "$1=\"[0-9]*\"" "$dir/result.xml" 2>/dev/null | head -1 | tr -dc 0-9; }
+total=$(count total) f=$(count failed) e=$(count errors) skipped=$(count skipped)
+failed=$(( ${f:-0} + ${e:-0} ))
+echo "$(( ${total:-0} - failed - ${skipped:-0} )) passed, $failed failed"
+[ "${total:-0}" -gt 0 ] && [ "$failed" -eq 0 ]
