@@ -8,7 +8,7 @@ Partial Public Class frm交付決定書印刷
 
     Private Furikomibi As Date
     Private dPrintData() As PRINT_DATA
-    Private dKyuufuData As List(Of KYUUFU_DATA)
+    Private dKyuufuData As New List(Of KYUUFU_DATA)
     Private dJititaiData As JITITAI_DATA
     Private d発送日 As Date
     Private pRecordCount As Long
@@ -223,7 +223,7 @@ Partial Public Class frm交付決定書印刷
                 Case "上尾市"
                     dPrintData(i).振込み日 = dKyuufuData(i).受付日
                 Case "佐倉市"
-                    If gSystemMode = SYSTEM.成東 And chkCSV.Checked = False Then
+                    If gSystemMode = cSystemMode.成東 And chkCSV.Checked = False Then
                         dPrintData(i).文書管理番号 = Me.txt番号.Text.Trim
                     End If
             End Select
@@ -309,7 +309,7 @@ Partial Public Class frm交付決定書印刷
 
                 ' This overwrites the padded branch code above, so in 成東 mode it survives only
                 ' when CSV output is checked. Keep this order.
-                If gSystemMode = SYSTEM.成東 And chkCSV.Checked = False Then
+                If gSystemMode = cSystemMode.成東 And chkCSV.Checked = False Then
                     'CSV出力ではない場合は支店名をセット
                     dPrintData(i).支店名 = dKyuufuData(i).支店名
                 End If

@@ -13,7 +13,7 @@ Partial Public Class frm申請書印刷
 #Region " 印刷用の構造体"
 #End Region
 
-    Private Function BuildInsertQuery_syritec_Head(ix As Integer, ixP As Integer) As String
+    Private Function BuildInsertQuery_上尾市_Head(ix As Integer, ixP As Integer) As String
         Dim a_SQLstr As String
         a_SQLstr = ""
         a_SQLstr = a_SQLstr & "INSERT INTO 申請書 "
@@ -129,7 +129,7 @@ Partial Public Class frm申請書印刷
     ''' <summary>
     ''' PageDown分のデータを作成する
     ''' </summary>
-    Private Function BuildInsertQuery_syritec_Tail(ix As Integer, ixP As Integer, PDRow As Integer) As String
+    Private Function BuildInsertQuery_上尾市_Tail(ix As Integer, ixP As Integer, PDRow As Integer) As String
         Dim a_SQLstr As String
         a_SQLstr = ""
         a_SQLstr = a_SQLstr & "INSERT INTO 申請書 "
@@ -249,7 +249,7 @@ Partial Public Class frm申請書印刷
     ''' 上尾市デフォルト1ページデータの作成
     ''' </summary>
     ''' <param name="ix">ID</param>
-    Private Function BuildInsertQuery_syritec_SinglePage(ix As Integer) As String
+    Private Function BuildInsertQuery_上尾市_SinglePage(ix As Integer) As String
         Dim a_SQLstr As String
         a_SQLstr = "INSERT INTO 申請書 "
         a_SQLstr = a_SQLstr & " (バーコード,照会番号,市区町村名,市区町村長名,市区町村長役職,世帯コード,"
