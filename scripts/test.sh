@@ -13,7 +13,9 @@ dotnet build tests/PremiumKanri.Tests.vbproj -v q -nologo | grep -E "error|rror\
 sed "s/^DB_Port=.*/DB_Port=$port/" src/PremiumKanri.ini > "$dir/test.ini"
 export MONO_IOMAP=all PREMIUMKANRI_INI="$dir/test.ini"
 runner="$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-xvfb-run -a mono "$runner" tests/bin/Debug/net48/PremiumKanri.Tests.dll -parallel none -noappdomain -xml "$dir/result.xml" || true
+# run from the tests' folder, so that the program finds the files it keeps beside its exe (給付金印刷.org, Excel/)
+cp -u "$(dirname "$runner")"/xunit.console.exe* "$(dirname "$runner")"/xunit.runner.*.dll tests/bin/Debug/net48/
+xvfb-run -a mono tests/bin/Debug/net48/xunit.console.exe tests/bin/Debug/net48/PremiumKanri.Tests.dll -parallel none -noappdomain -xml "$dir/result.xml" || true
 total=$(grep -o 'total="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)
 failed=$(grep -o 'failed="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)
 errors=$(grep -o 'errors="[0-9]*"' "$dir/result.xml" | head -1 | tr -dc 0-9)

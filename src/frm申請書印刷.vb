@@ -22,6 +22,7 @@ Partial Public Class frm申請書印刷
     Private Sub MakePrintData2()
         Dim lst As New List(Of PRINT_DATA), p As PRINT_DATA = Nothing, j As Integer, cnt As Integer
         With mobjRecordSet
+            .MoveFirst()
             Do Until .EOF
                 Dim 世帯 As Long = gobjDBRelate.GetDBLong(.Fields("世帯コード").Value)
                 If lst.Count = 0 OrElse lst(lst.Count - 1).世帯コード <> 世帯 Then

@@ -82,6 +82,10 @@ Namespace ADODB
             If Not EOF Then Position += 1
         End Sub
 
+        Public Sub MoveFirst()
+            Position = 0
+        End Sub
+
         Public Sub Close()
             Rows.Clear()
             Position = 0

@@ -1,0 +1,78 @@
+Imports Microsoft.Office.Interop
+
+''' <summary>Printing through the work file 給付金印刷.mdb: 申請書印刷 and 交付決定書印刷.</summary>
+Public Class 印刷Tests
+  Private Shared ReadOnly 和暦 As Func(Of Date, String) = Function(d) C日付.和暦変換(d, "gy年M月d日")
+
+  ''' <summary>A household of two (状態フラグ given) with an account; returns its barcode.</summary>
+  Private Shared Function 世帯(世帯コード As Long, 状態 As Integer) As String
+    開始()
+    Dim bc As String = "11" & 世帯コード.ToString("00000000000")
+    実行("INSERT INTO 定額給付情報 (種別コード,国籍区分,世帯コード,支給番号,世帯人数,代表者番号,申請者番号,バーコード,状態フラグ,給付額計,審査結果,審査日,受付日) VALUES (0,0,?,?,2,?,?,?,?,25000,'0',CURDATE(),CURDATE())", 世帯コード, 世帯コード, 世帯コード * 10, 世帯コード * 10, bc, 状態)
+    実行("INSERT INTO 振込情報 (種別コード,国籍区分,世帯コード,支給方法区分,金融機関区分,金融機関コード,支店コード,口座種類コード,口座番号,口座名義人カナ,削除フラグ) VALUES (0,0,?,'1','1',1001,101,'0',1234567,'ﾃｽﾄ','0')", 世帯コード)
+    For i As Integer = 0 To 1
+      実行("INSERT INTO PremJ.個人情報 (個人番号,世帯コード,国籍区分,住民区分,漢字氏名,カナ氏名,生年月日,性別,続柄コード,続柄名,現住所郵便番号,現住所１,現住所２,定額給付額区分,臨給表示順) VALUES (?,?,0,'0',?,'ﾃｽﾄ','19800101','1','01',?,'1234567','本町一丁目2番3号','',?,?)", 世帯コード * 10 + i, 世帯コード, "印刷　" & {"太郎", "花子"}(i), {"世帯主", "妻"}(i), CStr(i + 1), CStr(i + 1))
+    Next
+    Return bc
+  End Function
+
+  Private Shared Function 作業ファイル行数(表 As String, バーコード As String) As Long
+    Dim con As New ADODB.Connection
+    con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(My.Application.Info.DirectoryPath, "給付金印刷.mdb"))
+    Dim n As Long = CLng(con.Execute("SELECT COUNT(*) FROM " & 表 & " WHERE バーコード = '" & バーコード & "'").Fields(0).Value)
+    con.Close()
+    Return n
+  End Function
+
+  Private Shared Function 申請書画面(Optional バーコード As String = "") As frm申請書印刷
+    Dim f As New frm申請書印刷 With {.pバーコード = バーコード}
+    f.Show()
+    Return f
+  End Function
+
+  <Fact>
+  Public Sub 申請書_期間の未申請者分を印刷すると作業ファイルに書き発送日と送付番号を付ける()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 1)
+    Dim f = 申請書画面()
+    f.chk1_4.Checked = True
+    Dim n As Integer = Access.Application.Printed.Count
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Empty(msgs)
+    Assert.Equal(1L, 作業ファイル行数("申請書", bc))
+    Assert.Contains(Access.Application.Printed.Skip(n), Function(l) l.StartsWith("申請書_世帯" & vbTab & "print"))
+    Assert.Equal(Today, CDate(値("SELECT 発送日 FROM 定額給付情報 WHERE 世帯コード = ?", hc)))
+    Assert.True(CInt(値("SELECT 送付番号 FROM 定額給付情報 WHERE 世帯コード = ?", hc)) > 0)
+  End Sub
+
+  <Fact>
+  Public Sub 申請書_個別受付からの再発行は一世帯をプレビューしIsUpdatedを返す()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 1)
+    Dim f = 申請書画面(bc)
+    Dim n As Integer = Access.Application.Printed.Count
+    Dim msgs = 応答して実行(Sub() f.cmdPreview.PerformClick())
+    f.Close()
+    Assert.Empty(msgs)
+    Assert.True(f.IsUpdated)
+    Assert.Equal("申請書_世帯" & vbTab & "preview" & vbTab & "1", Access.Application.Printed(n))
+  End Sub
+
+  <Fact>
+  Public Sub 申請書_発送日が空なら印刷しない()
+    Dim f = 申請書画面()
+    f.txt発送日.Text = ""
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Equal({"発送日が入力されていません"}, msgs)
+  End Sub
+
+  <Fact>
+  Public Sub 申請書_期間が逆なら印刷しない()
+    Dim f = 申請書画面()
+    f.chk1_4.Checked = True
+    f.txt日付開始.Text = 和暦(Today.AddDays(2))
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Equal({"期間の終了日に開始日以前の日付が指定されています"}, msgs)
+  End Sub
+End Class
