@@ -75,4 +75,83 @@ Public Class 印刷Tests
     f.Close()
     Assert.Equal({"期間の終了日に開始日以前の日付が指定されています"}, msgs)
   End Sub
+  Private Shared Function 交付画面(Optional バーコード As String = "") As frm交付決定書印刷
+    Dim f As New frm交付決定書印刷 With {.pバーコード = バーコード, .p支給区分 = 1, .p国籍区分 = "0"}
+    f.Show()
+    Return f
+  End Function
+
+  <Fact>
+  Public Sub 申請書_該当がなければ知らせる()
+    Dim f = 申請書画面()
+    f.chk1_5.Checked = True
+    f.txt日付開始.Text = 和暦(Today.AddYears(-30))
+    f.txt日付終了.Text = 和暦(Today.AddYears(-30))
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Equal({"該当する給付情報が取得できませんでした"}, msgs)
+  End Sub
+
+  <Fact>
+  Public Sub 交付決定書_明細は引換券を個人ごとに書き支給通知書発送日を付ける()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 5)
+    Dim f = 交付画面()
+    Dim n As Integer = Access.Application.Printed.Count
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Empty(msgs)
+    Assert.Equal(1L, 作業ファイル行数("交付決定通知書", bc))
+    Assert.Equal(2L, 作業ファイル行数("交付決定通知書明細", bc))
+    Assert.StartsWith("プレミアム付商品券購入引換券" & vbTab & "print", Access.Application.Printed(n))
+    Assert.Equal(Today, CDate(値("SELECT 支給通知書発送日 FROM 定額給付情報 WHERE 世帯コード = ?", hc)))
+    Assert.True(f.IsUpdated)
+  End Sub
+
+  <Fact>
+  Public Sub 交付決定書_合計は世帯ごとにプレビューする()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 5)
+    Dim f = 交付画面()
+    f.optType1_2.Checked = True
+    f.optRepo1_1.Checked = True
+    Dim n As Integer = Access.Application.Printed.Count
+    Dim msgs = 応答して実行(Sub() f.cmdPreview.PerformClick())
+    f.Close()
+    Assert.Empty(msgs)
+    Assert.Equal(1L, 作業ファイル行数("交付決定通知書", bc))
+    Assert.Equal(0L, 作業ファイル行数("交付決定通知書明細", bc))
+    Assert.StartsWith("プレミアム付商品券購入引換券" & vbTab & "preview", Access.Application.Printed(n))
+  End Sub
+
+  <Fact>
+  Public Sub 交付決定書_CSVを書く()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 5)
+    Dim f = 交付画面()
+    f.chkCSV.Checked = True
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Equal({"支給通知書用CSVファイルを出力しました"}, msgs)
+    Assert.Contains(bc, IO.File.ReadAllText(IO.Path.Combine(My.Application.Info.DirectoryPath, "臨時福祉給付金支給通知書.CSV")))
+  End Sub
+
+  <Fact>
+  Public Sub 交付決定書_個別受付からの一世帯はIsUpdatedを返す()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 5)
+    Dim f = 交付画面(bc)
+    f.txt振込予定日.Text = 和暦(Today.AddDays(3))
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Empty(msgs)
+    Assert.True(f.IsUpdated)
+    Assert.Equal(1L, 作業ファイル行数("交付決定通知書", bc))
+  End Sub
+
+  <Fact>
+  Public Sub 交付決定書_支給内容が選ばれていなければ出力しない()
+    Dim f = 交付画面()
+    f.chk2_1.Checked = False
+    f.chk2_2.Checked = False
+    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+    f.Close()
+    Assert.Equal({"出力対象（支給内容）が選択されていません"}, msgs)
+  End Sub
 End Class
