@@ -2,6 +2,3 @@
 Public Class frm審査NG
     Inherits Form
 End Class
-Public Class frm審査NG一括更新
-    Inherits Form
-End Class

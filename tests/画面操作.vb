@@ -1,22 +1,62 @@
 Imports System.Reflection
 
-''' <summary>Message boxes answered while a screen runs: a timer finds the open MessageBoxForm, records its text and closes it.</summary>
+''' <summary>
+''' Drives screens as a user does: answers the message boxes that block (recording their text), types into
+''' a text box and presses Enter or another key, clicks a button; controls are found by name.
+''' </summary>
 Public Module 画面操作
-  ''' <summary>Runs the action, answering each message box with the given result; returns the texts shown.</summary>
-  Public Function 応答して実行(action As Action, Optional answer As DialogResult = DialogResult.OK) As List(Of String)
-    Dim texts As New List(Of String)
-    Using t As New Timer With {.Interval = 50}
-      AddHandler t.Tick, Sub()
-                           For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                             If f.GetType().Name <> "MessageBoxForm" Then Continue For
-                             texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                             f.DialogResult = answer
-                           Next
-                         End Sub
-      t.Start()
-      action()
-      t.Stop()
-    End Using
-    Return texts
+  ''' <summary>The texts of the message boxes answered since the last 応答する.</summary>
+  Public ReadOnly メッセージ As New List(Of String)
+  Private m応答 As New Queue(Of DialogResult)
+  Private WithEvents mTimer As New Timer With {.Interval = 50}
+
+  ''' <summary>From now on each message box gets the next answer (the last one repeats).</summary>
+  Public Sub 応答する(ParamArray 応答() As DialogResult)
+    メッセージ.Clear()
+    m応答 = New Queue(Of DialogResult)(応答)
+    mTimer.Start()
+  End Sub
+
+  Private Sub mTimer_Tick(sender As Object, e As EventArgs) Handles mTimer.Tick
+    For Each f As Form In Application.OpenForms
+      If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+        メッセージ.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+        f.DialogResult = If(m応答.Count > 1, m応答.Dequeue, m応答.Peek)
+        Return
+      End If
+    Next
+  End Sub
+
+  ''' <summary>Runs 操作 answering every message box with 答え; returns the boxes' texts in order.</summary>
+  Public Function 応答して実行(操作 As Action, Optional 答え As DialogResult = DialogResult.OK) As List(Of String)
+    応答する(答え)
+    操作()
+    Return メッセージ.ToList
   End Function
+
+  ''' <summary>Clicks the button and returns the texts of the message boxes it opened.</summary>
+  Public Function クリック(button As Button, Optional 答え As DialogResult = DialogResult.OK) As List(Of String)
+    Return 応答して実行(AddressOf button.PerformClick, 答え)
+  End Function
+
+  Public Function 部品(Of T As Control)(frm As Form, strName As String) As T
+    Return CType(frm.Controls.Find(strName, True)(0), T)
+  End Function
+
+  ''' <summary>Types the text into the box and presses Enter.</summary>
+  Public Sub 入力(frm As Form, strName As String, strText As String)
+    Dim txt As TextBox = 部品(Of TextBox)(frm, strName)
+    txt.Text = strText
+    GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(txt, New Object() {New KeyPressEventArgs(ChrW(13))})
+  End Sub
+
+  Public Sub 押す(frm As Form, strName As String)
+    部品(Of Button)(frm, strName).PerformClick()
+    Application.DoEvents()
+  End Sub
+
+  ''' <summary>A key pressed on a control, through its own KeyDown.</summary>
+  Public Sub キー(ctl As Control, key As Keys)
+    GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {New KeyEventArgs(key)})
+  End Sub
 End Module
