@@ -15,7 +15,7 @@ Partial Public Class frm個別受付
     ''' 支給方法選択ON/OFF
     ''' </summary>
     ''' <remarks></remarks>
-    Private mSupplyWayNecessary As Boolean = False
+    Protected mSupplyWayNecessary As Boolean = False
 
     ''' <summary>
     ''' 支給方法記憶
@@ -23,30 +23,6 @@ Partial Public Class frm個別受付
     ''' <remarks></remarks>
     Private mSupplyWaySaved As Boolean = False
 
-    ''' <summary>
-    ''' 受付画面 
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private lblAcceptDate As New TextBoxSetting.ReadonlyText
-    Private lblDecline As New LabelNoClear
-    Private lblRescission As New LabelNoClear
-    Private lblRepayment As New LabelNoClear
-    Private lblNotReach As New LabelNoClear
-
-    ''' <summary>
-    ''' 最終進捗 
-    ''' </summary>
-    ''' <remarks></remarks>
-    Private lblBankItem0 As New LabelNoClear
-    Private lblBankItem1 As New LabelNoClear
-    Private lblBankItem4 As New LabelNoClear
-    Private lblBankNameNo As New TextBoxSetting.ReadonlyText
-    Private lblBranchNameNo As New TextBoxSetting.ReadonlyText
-    Private lblAccountNo As New TextBoxSetting.ReadonlyText
-    Private lblAccountName As New TextBoxSetting.ReadonlyText
-    Private lblBookNo0 As New TextBoxSetting.ReadonlyText
-    Private lblBookNo1 As New TextBoxSetting.ReadonlyText
-    Private lblBookAccountName As New TextBoxSetting.ReadonlyText
     Private mFormState As FormState = FormState.UnInitialized
     Private mIndexActivePerson As Integer = Integer.MinValue
 

@@ -213,7 +213,7 @@ Partial Public Class frm個別受付
             isBankInfo = IsBankInfoFormat
             ' When IsBankInfoFormat is true, the account information is deleted without asking.
             ' The question is asked only when a payment method code other than 0 is set.
-            If isBankInfo = False AndAlso m支給方法区分C <> 0 Then
+            If isBankInfo = False AndAlso m支給方法区分C <> "0"c Then
                 confirm = "この申し込みに設定されている口座情報も削除しますか？"
                 isBankInfo = MessageBox.Show(confirm, "口座情報削除", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes
             End If

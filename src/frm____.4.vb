@@ -16,7 +16,6 @@ Partial Public Class frm個別受付
     ''' addSearchHistory trims the oldest entries only at this count, which in practice never limits
     ''' the list.
     ''' </summary>
-    Private Const cSearchHistoryMax As Integer = Integer.MaxValue - 1   'バーコード検索履歴：最大件数
 
     '-- 申請情報
 

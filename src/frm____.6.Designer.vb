@@ -1,10 +1,10 @@
 Partial Class frm個別受付
     Inherits frm受付系画面ベース
 
-    Friend WithEvents lblH_ReprintCount As PremiumKanri.導入モジュール.部品.LabelNoClear
+    Friend WithEvents lblH_ReprintCount As PremiumKanri.LabelNoClear
     Friend WithEvents pnlAgain As System.Windows.Forms.Panel
     Friend WithEvents cmbAgain As System.Windows.Forms.ComboBox
-    Friend WithEvents lblH_Again As PremiumKanri.導入モジュール.部品.LabelNoClear
+    Friend WithEvents lblH_Again As PremiumKanri.LabelNoClear
     Friend WithEvents tbpProgressShowRepayment As System.Windows.Forms.TabPage
     Friend WithEvents lblProgressRegRepaymentBankInfo As System.Windows.Forms.Label
     Friend WithEvents lblProgressRepaymentTarget As System.Windows.Forms.Label
@@ -21,36 +21,36 @@ Partial Class frm個別受付
     Friend WithEvents lblCover As System.Windows.Forms.Label
     Friend WithEvents pnlCover2 As System.Windows.Forms.Panel
     Friend WithEvents rdoBankItem4 As System.Windows.Forms.RadioButton
-    Friend WithEvents lblDeputy As PremiumKanri.導入モジュール.部品.LabelNoClear
+    Friend WithEvents lblDeputy As PremiumKanri.LabelNoClear
     Friend WithEvents lblProgressExaminePD As System.Windows.Forms.Label
     Friend WithEvents lblA_Progress2Pd As System.Windows.Forms.Label
     Friend WithEvents lblProgressOngoing As System.Windows.Forms.Label
     Friend WithEvents lblA_Progress3 As System.Windows.Forms.Label
-    Friend WithEvents lblClassification As PremiumKanri.導入モジュール.部品.ReadonlyText
-    Friend WithEvents lblH_Classification As PremiumKanri.導入モジュール.部品.LabelNoClear
-    Friend WithEvents txtPersonNo As PremiumKanri.導入モジュール.部品.TextBoxNumber
+    Friend WithEvents lblClassification As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_Classification As PremiumKanri.LabelNoClear
+    Friend WithEvents txtPersonNo As PremiumKanri.TextBoxNumber
     Friend WithEvents lblPublicServant As System.Windows.Forms.Label
     Friend WithEvents lblProgressRegBankInfo As System.Windows.Forms.Label
     Friend WithEvents lblA_Progress4 As System.Windows.Forms.Label
-    Friend WithEvents lblSendName As PremiumKanri.導入モジュール.部品.ReadonlyText
-    Friend WithEvents lblH_SendName As PremiumKanri.導入モジュール.部品.LabelNoClear
+    Friend WithEvents lblSendName As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_SendName As PremiumKanri.LabelNoClear
     Friend WithEvents pnlApplicationInfo As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents lblPaySum As PremiumKanri.導入モジュール.部品.ReadonlyText
-    Friend WithEvents lblH_PaySum As PremiumKanri.導入モジュール.部品.LabelNoClear
-    Friend WithEvents lblH_LastBarcord As PremiumKanri.導入モジュール.部品.LabelNoClear
-    Friend WithEvents lblLastBarcord As PremiumKanri.導入モジュール.部品.ReadonlyText
+    Friend WithEvents lblPaySum As PremiumKanri.ReadonlyText
+    Friend WithEvents lblH_PaySum As PremiumKanri.LabelNoClear
+    Friend WithEvents lblH_LastBarcord As PremiumKanri.LabelNoClear
+    Friend WithEvents lblLastBarcord As PremiumKanri.ReadonlyText
     Friend WithEvents lblProgressNotPost As System.Windows.Forms.Label
     Friend WithEvents lblProgressNoProvide As System.Windows.Forms.Label
     Friend WithEvents lblA_Progress0No As System.Windows.Forms.Label
     Friend WithEvents chkRescission As System.Windows.Forms.CheckBox
     Public WithEvents btnDeleteBankInfo As System.Windows.Forms.Button
     Friend WithEvents lblHasLastPayment As System.Windows.Forms.Label
-    Friend WithEvents lblFormName As PremiumKanri.導入モジュール.部品.LabelNoClear
+    Friend WithEvents lblFormName As PremiumKanri.LabelNoClear
     Friend WithEvents pnlProgressInfo As System.Windows.Forms.Panel
     Friend WithEvents lblProgressInfo As System.Windows.Forms.Label
     Friend WithEvents chkDeputyApply As System.Windows.Forms.CheckBox
-    Friend WithEvents lblH_SendNo As PremiumKanri.導入モジュール.部品.LabelNoClear
-    Friend WithEvents lblSendNo As PremiumKanri.導入モジュール.部品.ReadonlyText
+    Friend WithEvents lblH_SendNo As PremiumKanri.LabelNoClear
+    Friend WithEvents lblSendNo As PremiumKanri.ReadonlyText
     Friend WithEvents pnlProgressShowP As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lblA_6 As System.Windows.Forms.Label
     Friend WithEvents lblProgressReturnP As System.Windows.Forms.Label

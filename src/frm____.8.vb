@@ -33,6 +33,8 @@ Partial Public Class frm個別受付
         Setting = 2
         Shown = 3
         Edited = 4
+        Editable = Shown
+        Selected = Shown
     End Enum
 #End Region
 
