@@ -15,7 +15,7 @@ export MONO_IOMAP=all PREMIUMKANRI_INI="$dir/test.ini"
 runner="$(dotnet nuget locals global-packages -l | sed 's/^[^:]*: *//')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 # run from the tests' folder, so that the program finds the files it keeps beside its exe (給付金印刷.org, Excel/)
 cp -u "$(dirname "$runner")"/xunit.console.exe* "$(dirname "$runner")"/xunit.runner.*.dll tests/bin/Debug/net48/
-xvfb-run -a mono tests/bin/Debug/net48/xunit.console.exe tests/bin/Debug/net48/PremiumKanri.Tests.dll -parallel none -noappdomain -xml "$dir/result.xml" || true
+timeout 1500 xvfb-run -a mono tests/bin/Debug/net48/xunit.console.exe tests/bin/Debug/net48/PremiumKanri.Tests.dll -parallel none -noappdomain -xml "$dir/result.xml" || true
 count() { grep -o "$1=\"[0-9]*\"" "$dir/result.xml" 2>/dev/null | head -1 | tr -dc 0-9; }
 total=$(count total) f=$(count failed) e=$(count errors) skipped=$(count skipped)
 failed=$(( ${f:-0} + ${e:-0} ))

@@ -4,9 +4,12 @@ Imports Microsoft.Office.Interop
 Public Class 印刷Tests
   Private Shared ReadOnly 和暦 As Func(Of Date, String) = Function(d) C日付.和暦変換(d, "gy年M月d日")
 
+  Public Sub New()
+    開始()
+  End Sub
+
   ''' <summary>A household of two (状態フラグ given) with an account; returns its barcode.</summary>
   Private Shared Function 世帯(世帯コード As Long, 状態 As Integer) As String
-    開始()
     Dim bc As String = "11" & 世帯コード.ToString("00000000000")
     実行("INSERT INTO 定額給付情報 (種別コード,国籍区分,世帯コード,支給番号,世帯人数,代表者番号,申請者番号,バーコード,状態フラグ,給付額計,審査結果,審査日,受付日) VALUES (0,0,?,?,2,?,?,?,?,25000,'0',CURDATE(),CURDATE())", 世帯コード, 世帯コード, 世帯コード * 10, 世帯コード * 10, bc, 状態)
     実行("INSERT INTO 振込情報 (種別コード,国籍区分,世帯コード,支給方法区分,金融機関区分,金融機関コード,支店コード,口座種類コード,口座番号,口座名義人カナ,削除フラグ) VALUES (0,0,?,'1','1',1001,101,'0',1234567,'ﾃｽﾄ','0')", 世帯コード)

@@ -9,6 +9,7 @@ Public Module 画面操作
   Public ReadOnly メッセージ As New List(Of String)
   Private m応答 As New Queue(Of DialogResult)
   Private WithEvents mTimer As New Timer With {.Interval = 50}
+  Private m開いたら As New List(Of KeyValuePair(Of Type, Action(Of Form)))
 
   ''' <summary>From now on each message box gets the next answer (the last one repeats).</summary>
   Public Sub 応答する(ParamArray 応答() As DialogResult)
@@ -24,7 +25,20 @@ Public Module 画面操作
         f.DialogResult = If(m応答.Count > 1, m応答.Dequeue, m応答.Peek)
         Return
       End If
+      For Each p In m開いたら
+        If f.GetType Is p.Key AndAlso f.Visible Then
+          m開いたら.Remove(p)
+          f.BeginInvoke(p.Value, f)
+          Return
+        End If
+      Next
     Next
+  End Sub
+
+  ''' <summary>When a screen of type T opens (e.g. modally from a click), 操作 runs on it once.</summary>
+  Public Sub 開いたら(Of T As Form)(操作 As Action(Of T))
+    m開いたら.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) 操作(DirectCast(f, T))))
+    mTimer.Start()
   End Sub
 
   ''' <summary>Runs 操作 answering every message box with 答え; returns the boxes' texts in order.</summary>
