@@ -66,7 +66,7 @@ Public Module mdlメイン
   ''' returns its path; "" when the template is missing.
   ''' </summary>
   Public Function CreateTempXls(strTemplateName As String) As String
-    Dim strTemplate As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "Excel", strTemplateName & ".xls")
+    Dim strTemplate As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(mdlメイン).Assembly.Location), "Excel", strTemplateName & ".xls")
     If Not IO.File.Exists(strTemplate) Then Return String.Empty
     Dim strTemp As String = IO.Path.Combine(IO.Path.GetTempPath(), strTemplateName & Now.ToString("yyyyMMddHHmmssfff") & ".xls")
     IO.File.Copy(strTemplate, strTemp, True)
