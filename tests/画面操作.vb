@@ -7,6 +7,8 @@ Imports System.Reflection
 Public Module 画面操作
   ''' <summary>The texts of the message boxes answered since the last 応答する.</summary>
   Public ReadOnly メッセージ As New List(Of String)
+  ''' <summary>File names typed, in turn, into the save dialogs that open.</summary>
+  Public ReadOnly 保存先 As New Queue(Of String)
   Private m応答 As New Queue(Of DialogResult)
   Private WithEvents mTimer As New Timer With {.Interval = 50}
   Private m開いたら As New List(Of KeyValuePair(Of Type, Action(Of Form)))
@@ -14,6 +16,7 @@ Public Module 画面操作
   ''' <summary>From now on each message box gets the next answer (the last one repeats).</summary>
   Public Sub 応答する(ParamArray 応答() As DialogResult)
     メッセージ.Clear()
+    保存先.Clear()
     m応答 = New Queue(Of DialogResult)(応答)
     mTimer.Start()
   End Sub
@@ -21,8 +24,16 @@ Public Module 画面操作
   Private Sub mTimer_Tick(sender As Object, e As EventArgs) Handles mTimer.Tick
     For Each f As Form In Application.OpenForms
       If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
-        メッセージ.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+        メッセージ.Add(CStr(欄(f, "msgbox_text")))
         f.DialogResult = If(m応答.Count > 1, m応答.Dequeue, m応答.Peek)
+        Return
+      ElseIf f.GetType.Name = "DialogForm" AndAlso f.Visible Then
+        ' Mono's file dialogs reuse this form; it waits while its file name is not yet a full path.
+        Dim dlg As Object = 欄(f, "owner")
+        Dim cmb As ComboBox = CType(欄(dlg, "fileNameComboBox"), ComboBox)
+        If IO.Path.IsPathRooted(cmb.Text) OrElse 保存先.Count = 0 Then Continue For
+        cmb.Text = 保存先.Dequeue()
+        f.BeginInvoke(New Action(AddressOf CType(欄(dlg, "openSaveButton"), Button).PerformClick))
         Return
       End If
       For Each p In m開いたら
@@ -34,6 +45,15 @@ Public Module 画面操作
       Next
     Next
   End Sub
+
+  ''' <summary>A private field, declared on the object's type or one of its bases.</summary>
+  Private Function 欄(o As Object, strName As String) As Object
+    Dim t As Type = o.GetType
+    Do Until t.GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing
+      t = t.BaseType
+    Loop
+    Return t.GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
+  End Function
 
   ''' <summary>When a screen of type T opens (e.g. modally from a click), 操作 runs on it once.</summary>
   Public Sub 開いたら(Of T As Form)(操作 As Action(Of T))
