@@ -22,6 +22,11 @@ Public Module mdlメイン
     Application.EnableVisualStyles()
     Application.SetCompatibleTextRenderingDefault(False)
     If Not 初期化() Then Return
+    ' A number as the last argument is a person number: the menu opens 受付 for that person, then ends.
+    Dim args() As String = Environment.GetCommandLineArgs()
+    Dim lngPersonNumber As Long
+    If Not (args.Length > 1 AndAlso Long.TryParse(args(args.Length - 1), lngPersonNumber)) Then lngPersonNumber = Long.MinValue
+    Application.Run(New frmメインメニュー(lngPersonNumber))
   End Sub
 
   ''' <summary>

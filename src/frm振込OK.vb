@@ -1,0 +1,4 @@
+''' <summary>振込OKの登録画面。</summary>
+Public Class frm振込OK
+    Inherits frmベース
+End Class

@@ -1,0 +1,4 @@
+''' <summary>詳細設定の画面。</summary>
+Public Class frm詳細設定
+    Inherits frmベース
+End Class
