@@ -481,7 +481,7 @@ Partial Public Class frm個別受付
 		doSearch_ShowDataListFamilyInfo()
 
 		'処理状況の表示
-		doSearch_ShowDataProgressDateView()
+		doSearch_ShowDataProgressView()
 
 		'経緯の表示
 		doSearch_ShowDataProgressDateView()

@@ -226,6 +226,51 @@ Partial Public Class frm個別受付
         End If
         rs.Close()
     End Sub
+
+    ''' <summary>現在の進捗状況の段階を強調表示します。</summary>
+    Private Sub doSearch_ShowDataProgressView()
+        clearProgressShow(tbpProgressShow)
+        Dim strName As String
+        Select Case CType(m進捗状況I, ProgressCode)
+            Case ProgressCode.申請書発送済, ProgressCode.再発送P : strName = "Post"
+            Case ProgressCode.返戻P : strName = "Return"
+            Case ProgressCode.受付P : strName = "Accept"
+            Case ProgressCode.審査P
+                Select Case m審査結果I
+                    Case InspectResultCode.審査NG : strName = "ExamineNG"
+                    Case InspectResultCode.審査中 : strName = "Ongoing"
+                    Case InspectResultCode.保留 : strName = "ExaminePD"
+                    Case InspectResultCode.不支給 : strName = "NoProvide"
+                    Case Else : strName = "Examine"
+                End Select
+            Case ProgressCode.口座登録P : strName = "RegBankInfo"
+            Case ProgressCode.振込データ作成P : strName = "PreparePay"
+            Case ProgressCode.振込P : strName = "Complete"
+            Case ProgressCode.辞退P : strName = "Decline"
+            Case ProgressCode.返金対象P : strName = "Repayment"
+            Case ProgressCode.引換券発送, ProgressCode.引換券再発送 : strName = "TicketPost"
+            Case ProgressCode.引換券返戻 : strName = "TicketReturn"
+            Case ProgressCode.引換券未発送 : strName = "TicketNotPost"
+            Case ProgressCode.保留P : strName = "ExaminePD"
+            Case Else : Return
+        End Select
+        For Each ctl As Control In tbpProgressShow.Controls.Find("lblProgress" & strName, True).Concat(tbpProgressShow.Controls.Find("lblProgress" & strName & "P", True))
+            ctl.BackColor = COLOR_PROGRESS(0)
+            ctl.Font = FONT_PROGRESS(0)
+        Next
+    End Sub
+
+    ''' <summary>Mono の DataGridView はセルの置き換えを挿入として行うため、押し出された元のセルを外します。</summary>
+    Private Sub dgvFamilyInfo_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles dgvFamilyInfo.RowsAdded
+        For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            AddHandler dgvFamilyInfo.Rows(i).Cells.CollectionChanged, AddressOf dgvFamilyInfoCells_CollectionChanged
+        Next
+    End Sub
+
+    Private Sub dgvFamilyInfoCells_CollectionChanged(sender As Object, e As System.ComponentModel.CollectionChangeEventArgs)
+        Dim cells As DataGridViewCellCollection = DirectCast(sender, DataGridViewCellCollection)
+        If e.Action = System.ComponentModel.CollectionChangeAction.Add AndAlso cells.Count > dgvFamilyInfo.ColumnCount Then cells.RemoveAt(cells.IndexOf(DirectCast(e.Element, DataGridViewCell)) + 1)
+    End Sub
 #End Region
 
 #Region "入力値"
@@ -409,15 +454,13 @@ Partial Public Class frm個別受付
         Return IO.Path.Combine(My.Application.Info.DirectoryPath, "Excel", strFileName)
     End Function
 
-    ''' <summary>雛形を画面情報フォルダへ複写し、その名前を返します。</summary>
+    ''' <summary>雛形を一時フォルダへ複写し、その名前を返します。</summary>
     Private Function GetExcelTempFilePath(ByVal strSource As String) As String
         If Not IO.File.Exists(strSource) Then
             ShowErrorMessageCommon("ファイルの出力に失敗しました。" & vbCrLf & "雛形ファイルが見つかりません。(" & strSource & ")")
             Return Nothing
         End If
-        Dim strDir As String = IO.Path.Combine(My.Application.Info.DirectoryPath, IO.Path.GetFileNameWithoutExtension(strSource))
-        IO.Directory.CreateDirectory(strDir)
-        Dim strDest As String = IO.Path.Combine(strDir, IO.Path.GetFileNameWithoutExtension(strSource) & m世帯コードL.ToString("00000000000") & "_" & Now.ToString(cExcelNameNowDateFormat) & ".xls")
+        Dim strDest As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetFileNameWithoutExtension(strSource) & Now.ToString("yyyyMMddHHmmssfff") & ".xls")
         IO.File.Copy(strSource, strDest, True)
         Return strDest
     End Function
