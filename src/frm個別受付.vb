@@ -42,7 +42,7 @@ Partial Public Class frm個別受付
 
     Protected Overridable ReadOnly Property IsFormRepayment() As Boolean
         Get
-            Return False
+            Return TypeOf Me Is frm返金対象登録 OrElse TypeOf Me Is frm返金口座登録 OrElse TypeOf Me Is frm返金完了
         End Get
     End Property
 
@@ -253,7 +253,7 @@ Partial Public Class frm個別受付
     ''' 給付方法と口座情報（0:給付方法 1:支給方法区分 2:金融機関区分 3:金融機関コード 4:支店コード
     ''' 5:口座種類コード 6:口座番号 7:口座名義人カナ）。入力に誤りがあれば Nothing。
     ''' </summary>
-    Private Function GetValueBankInfo(ByVal bolNoCheckWay As Boolean, ByVal bolNoCheckAccount As Boolean) As String()
+    Protected Function GetValueBankInfo(ByVal bolNoCheckWay As Boolean, ByVal bolNoCheckAccount As Boolean) As String()
         Dim info(7) As String
         Dim way As String = Nothing
         If rdoSupplyWayBank.Checked Then way = "1"

@@ -1,4 +1,10 @@
-''' <summary>審査NGの個別受付画面。</summary>
+''' <summary>審査結果（審査NG）を登録する画面。</summary>
 Public Class frm審査NG
-    Inherits frm個別受付
+    Inherits frm審査OK
+
+    Protected Overrides ReadOnly Property 審査結果 As InspectResultCode
+        Get
+            Return InspectResultCode.審査NG
+        End Get
+    End Property
 End Class

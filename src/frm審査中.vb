@@ -1,4 +1,10 @@
-''' <summary>審査中の個別受付画面。</summary>
+''' <summary>審査結果（審査中）を登録する画面。</summary>
 Public Class frm審査中
-    Inherits frm個別受付
+    Inherits frm審査OK
+
+    Protected Overrides ReadOnly Property 審査結果 As InspectResultCode
+        Get
+            Return InspectResultCode.審査中
+        End Get
+    End Property
 End Class

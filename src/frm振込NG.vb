@@ -1,4 +1,10 @@
-''' <summary>振込NGの個別受付画面。</summary>
+''' <summary>振込結果（振込NG）を登録する画面。</summary>
 Public Class frm振込NG
-    Inherits frm個別受付
+    Inherits frm振込OK
+
+    Protected Overrides ReadOnly Property 振込結果 As TransferResultCode
+        Get
+            Return TransferResultCode.振込NG
+        End Get
+    End Property
 End Class

@@ -16,7 +16,7 @@ Public Class 個別受付Tests
   End Sub
 
   ''' <summary>A two-person household at the given 状態フラグ; returns its barcode.</summary>
-  Private Function 世帯(lng世帯 As Long, int状態 As Integer, Optional str審査結果 As String = Nothing) As String
+  Friend Shared Function 世帯(lng世帯 As Long, int状態 As Integer, Optional str審査結果 As String = Nothing) As String
     Dim strBarcode As String = "8" & lng世帯.ToString.PadLeft(12, "0"c)
     実行("INSERT INTO [定額給付情報]([種別コード],[国籍区分],[世帯コード],[支給番号],[世帯人数],[代表者番号],[バーコード],[状態フラグ],[給付額計],[審査結果],[発送日])VALUES(0,0,?,?,2,?,?,?,20000,?,'2024-06-03')",
        lng世帯, lng世帯, lng世帯 * 10, strBarcode, int状態, str審査結果)
