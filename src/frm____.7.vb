@@ -105,8 +105,6 @@ Partial Public Class frm個別受付
                 End If
 
                 blnUpdate = True
-            Else
-                strSQL &= ",[給付方法]=NULL"
             End If
 
             Select Case intProgress

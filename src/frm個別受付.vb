@@ -107,6 +107,23 @@ Partial Public Class frm個別受付
         setBankInfoControls()
     End Sub
 
+    ''' <summary>理由の欄を出し、項目名の一覧を入れます（Tag は理由を記録する工程）。</summary>
+    Protected Sub InitializeControlsReason(ByVal progress As ProgressCode, ByVal strName As String, ByVal strView As String)
+        lblH_Reason.Text = strName
+        cmbReason.Tag = CInt(progress)
+        pnlReason.Visible = True
+        Dim rs As ADODB.Recordset = Nothing
+        If Not gobjDB.RsSelect("SELECT [キー１],[翻訳１] FROM " & TableAccept(strView) & " ORDER BY [キー１]", rs, 60) Then
+            ShowErrorMessageDB(strName & "の検索中にエラーが発生しました。", gobjDB.エラー内容)
+            Return
+        End If
+        Do Until rs.EOF
+            cmbReason.Items.Add(New ComboItemString(GetDBString(rs.Fields("翻訳１").Value), GetDBString(rs.Fields("キー１").Value)))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+    End Sub
+
     Private Sub resetFunctionSelectView()
         If objFunction Is Nothing Then Return
         For Each f As FunctionObject In objFunction
@@ -342,6 +359,12 @@ Partial Public Class frm個別受付
             If String.IsNullOrEmpty(info(i)) Then info(i) = Nothing
         Next
         Return info
+    End Function
+
+    ''' <summary>選んだ理由のコード。理由の欄がない画面では Nothing。</summary>
+    Protected Function GetValueReason() As String
+        If cmbReason.SelectedItem Is Nothing Then Return Nothing
+        Return CType(cmbReason.SelectedItem, ComboItemString).Code
     End Function
 
     ''' <summary>表示中の世帯の口座情報の件数。エラーのときは -1。</summary>

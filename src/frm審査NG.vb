@@ -7,4 +7,9 @@ Public Class frm審査NG
             Return InspectResultCode.審査NG
         End Get
     End Property
+
+    Protected Overrides Sub InitializeControls()
+        MyBase.InitializeControls()
+        InitializeControlsReason(ProgressCode.審査P, "不備理由", "v項目名_不備理由")
+    End Sub
 End Class

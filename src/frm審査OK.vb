@@ -1,5 +1,5 @@
 ''' <summary>
-''' 受付済の世帯に審査結果（審査OK）を登録する画面。frm審査NG・frm審査保留・frm審査中はこれを継ぎ、結果だけが違う。
+''' 受付済の世帯に審査結果（審査OK）を登録する画面。frm審査NG・frm審査保留・frm審査中はこれを継ぎ、結果だけが違う（審査NGは不備理由も選ぶ）。
 ''' </summary>
 Public Class frm審査OK
     Inherits frm個別受付
@@ -30,6 +30,7 @@ Public Class frm審査OK
         If ProgressValue = ProgressCode.None Then Exit Sub
         Dim data As New UpdateAcceptData
         data.審査結果I = 審査結果
+        data.不備理由S = GetValueReason()
         If AskSetProgress(ProgressValue, data) = False Then Exit Sub
         UpdateDB(ProgressValue, data)
     End Sub

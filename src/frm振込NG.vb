@@ -7,4 +7,9 @@ Public Class frm振込NG
             Return TransferResultCode.振込NG
         End Get
     End Property
+
+    Protected Overrides Sub InitializeControls()
+        MyBase.InitializeControls()
+        InitializeControlsReason(ProgressCode.振込P, "障害理由", "v項目名_振込み障害理由")
+    End Sub
 End Class

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 口座登録済の世帯に振込結果（振込OK、支給完了）を登録する画面。frm振込NGはこれを継ぎ、結果だけが違う。
+''' 口座登録済の世帯に振込結果（振込OK、支給完了）を登録する画面。frm振込NGはこれを継ぎ、結果だけが違う（振込NGは障害理由も選ぶ）。
 ''' </summary>
 Public Class frm振込OK
     Inherits frm個別受付
@@ -31,6 +31,7 @@ Public Class frm振込OK
         If ProgressValue = ProgressCode.None Then Exit Sub
         Dim data As New UpdateAcceptData
         data.振込結果I = 振込結果
+        data.障害理由S = GetValueReason()
         If AskSetProgress(ProgressValue, data) = False Then Exit Sub
         UpdateDB(ProgressValue, data)
     End Sub

@@ -5,6 +5,7 @@ Public Class frm返戻
     Protected Overrides Sub InitializeControls()
         Me.Text = GetModeTitleText(gSystemMode) & "　返戻"
         btnAccept.Text = "返戻"
+        InitializeControlsReason(ProgressCode.返戻P, "返戻理由", "v項目名_返戻理由")
     End Sub
 
     Protected Overrides Sub DoSearch_SetControl()
@@ -17,6 +18,7 @@ Public Class frm返戻
         Dim ProgressValue As ProgressCode = GetValueProgress(ProgressCode.返戻P)
         If ProgressValue = ProgressCode.None Then Exit Sub
         Dim data As New UpdateAcceptData
+        data.返戻理由S = GetValueReason()
         If AskSetProgress(ProgressValue, data) = False Then Exit Sub
         UpdateDB(ProgressValue, data)
     End Sub

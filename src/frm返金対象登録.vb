@@ -5,6 +5,7 @@ Public Class frm返金対象登録
     Protected Overrides Sub InitializeControls()
         Me.Text = GetModeTitleText(gSystemMode) & "　返金対象登録"
         btnAccept.Text = "返金" & vbLf & "対象"
+        InitializeControlsReason(ProgressCode.返金対象P, "返金理由", "v項目名_返金理由")
     End Sub
 
     Protected Overrides Sub DoSearch_SetControl()
@@ -16,6 +17,7 @@ Public Class frm返金対象登録
         Dim ProgressValue As ProgressCode = GetValueProgress(ProgressCode.返金対象P)
         If ProgressValue = ProgressCode.None Then Exit Sub
         Dim data As New UpdateAcceptData
+        data.返金理由S = GetValueReason()
         If AskSetProgress(ProgressValue, data) = False Then Exit Sub
         UpdateDB(ProgressValue, data)
     End Sub
