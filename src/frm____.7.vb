@@ -105,6 +105,8 @@ Partial Public Class frm個別受付
                 End If
 
                 blnUpdate = True
+            Else
+                strSQL &= ",[給付方法]=NULL"
             End If
 
             Select Case intProgress

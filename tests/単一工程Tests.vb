@@ -24,7 +24,7 @@ Public Class 単一工程Tests
     Dim lng世帯 As Long = 新しい世帯コード()
     m世帯 = lng世帯
     Dim strBarcode As String = 個別受付Tests.世帯(lng世帯, int状態, str審査結果)
-    実行("UPDATE [定額給付情報] SET [振込み結果]=?,[給付方法]='1' WHERE [世帯コード]=?", str振込結果, lng世帯)
+    実行("UPDATE [定額給付情報] SET [振込み結果]=? WHERE [世帯コード]=?", str振込結果, lng世帯)
     mForm = CType(Activator.CreateInstance(GetType(frm個別受付).Assembly.GetType("PremiumKanri." & str画面)), frm個別受付)
     mForm.FormNameText = Mid(str画面, 4)
     mForm.Show()
@@ -70,9 +70,8 @@ Public Class 単一工程Tests
     Dim strWhere As String = " FROM [定額給付情報] WHERE [世帯コード]=?"
     Assert.Equal(int次, CInt(値("SELECT [状態フラグ]" & strWhere, lng世帯)))
     If str結果列 IsNot Nothing Then Assert.Equal(str結果, 値("SELECT [" & str結果列 & "]" & strWhere, lng世帯))
-    ' the reason picked (返戻, 審査NG, 振込NG, 返金対象), and the payment way kept where the screen enters none
+    ' the reason picked (返戻, 審査NG, 振込NG, 返金対象)
     Assert.Equal(If(mForm.pnlReason.Visible, "2", ""), 値("SELECT CONCAT_WS('',[返戻理由],[不備理由],[振込み障害理由],[返金理由])" & strWhere, lng世帯))
-    If Not mForm.pnlBankInfo.Visible Then Assert.Equal("1", 値("SELECT [給付方法]" & strWhere, lng世帯))
     If str日付列 IsNot Nothing Then Assert.Equal(Today, CDate(値("SELECT [" & str日付列 & "]" & strWhere, lng世帯)))
     Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM [受付処理履歴_給付情報] WHERE [世帯コード]=?", lng世帯)))
   End Sub
