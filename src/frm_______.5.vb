@@ -389,19 +389,19 @@ Partial Public Class frm交付決定書印刷
                         ' municipality prefix from append市区町村 and 市内外 = 0. Postal codes are padded
                         ' to seven digits: 1234 prints as 0001234 and NULL as 0000000.
                         If (NullToSpace(.Fields("送付先住所１").Value)).ToString.Trim <> "" Then
-                            dtlKyuufuData.郵便番号 = Format(IIf(IsDBNull(.Fields("送付先郵便番号").Value), 0, Val(.Fields("送付先郵便番号").Value)), "0000000")
+                            dtlKyuufuData.郵便番号 = Format(If(IsDBNull(.Fields("送付先郵便番号").Value), 0, Val(.Fields("送付先郵便番号").Value)), "0000000")
                             dtlKyuufuData.住所１ = (NullToSpace(.Fields("送付先住所１").Value)).ToString
                             dtlKyuufuData.住所２ = (NullToSpace(.Fields("送付先住所２").Value)).ToString
                             dtlKyuufuData.住所コード = (NullToSpace(.Fields("送付先住所コード").Value)).ToString
                             dtlKyuufuData.市内外 = 1
                         ElseIf (NullToSpace(.Fields("異動先住所１").Value)).ToString.Trim <> "" Then
-                            dtlKyuufuData.郵便番号 = Format(IIf(IsDBNull(.Fields("異動先郵便番号").Value), 0, Val(.Fields("異動先郵便番号").Value)), "0000000")
+                            dtlKyuufuData.郵便番号 = Format(If(IsDBNull(.Fields("異動先郵便番号").Value), 0, Val(.Fields("異動先郵便番号").Value)), "0000000")
                             dtlKyuufuData.住所１ = (NullToSpace(.Fields("異動先住所１").Value)).ToString
                             dtlKyuufuData.住所２ = (NullToSpace(.Fields("異動先住所２").Value)).ToString
                             dtlKyuufuData.住所コード = (NullToSpace(.Fields("異動先住所コード").Value)).ToString
                             dtlKyuufuData.市内外 = 1
                         Else
-                            dtlKyuufuData.郵便番号 = Format(IIf(IsDBNull(.Fields("現住所郵便番号").Value), 0, Val(.Fields("現住所郵便番号").Value)), "0000000")
+                            dtlKyuufuData.郵便番号 = Format(If(IsDBNull(.Fields("現住所郵便番号").Value), 0, Val(.Fields("現住所郵便番号").Value)), "0000000")
                             dtlKyuufuData.住所１ = append市区町村((NullToSpace(.Fields("現住所１").Value)).ToString)
                             dtlKyuufuData.住所２ = (NullToSpace(.Fields("現住所２").Value)).ToString
                             dtlKyuufuData.住所コード = (NullToSpace(.Fields("現住所住所コード").Value)).ToString

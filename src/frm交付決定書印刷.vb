@@ -117,6 +117,8 @@ Partial Public Class frm交付決定書印刷
 
     Private Sub frm交付決定書印刷_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         pnl出力分印刷.Visible = (pバーコード <> "")
+        cmdRePrint.Visible = (pバーコード <> "")
+        cmdRePreview.Visible = (pバーコード <> "")
         lbl支給番号.Text = p支給番号
         chkCSV.Visible = (pバーコード = "")
         mIsUpdated = False

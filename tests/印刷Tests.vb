@@ -111,8 +111,9 @@ Public Class 印刷Tests
   End Sub
 
   <Fact>
-  Public Sub 交付決定書_合計は世帯ごとにプレビューする()
+  Public Sub 交付決定書_合計は郵便番号のない世帯も世帯ごとにプレビューする()
     Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 5)
+    実行("UPDATE PremJ.個人情報 SET 現住所郵便番号 = NULL WHERE 世帯コード = ?", hc)
     Dim f = 交付画面()
     f.optType1_2.Checked = True
     f.optRepo1_1.Checked = True
@@ -123,6 +124,27 @@ Public Class 印刷Tests
     Assert.Equal(1L, 作業ファイル行数("交付決定通知書", bc))
     Assert.Equal(0L, 作業ファイル行数("交付決定通知書明細", bc))
     Assert.StartsWith("プレミアム付商品券購入引換券" & vbTab & "preview", Access.Application.Printed(n))
+  End Sub
+
+  <Fact>
+  Public Sub 交付決定書_引換券発送のCtrlF8は発送済の世帯の引換券を作業ファイルで再印刷する()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 50)
+    実行("UPDATE 振込情報 SET 支給方法区分 = '3' WHERE 世帯コード = ?", hc)
+    Dim f As New frm引換券発送 With {.FormNameText = "引換券発送"}
+    f.Show()
+    f.txtBarcode.Text = bc
+    キー(f.txtBarcode, Keys.Enter)
+    Dim n As Integer = Access.Application.Printed.Count, msgs As List(Of String) = Nothing
+    開いたら(Of frm交付決定書印刷)(Sub(p)
+                               msgs = 応答して実行(Sub() p.cmdRePrint.PerformClick())
+                               p.Close()
+                             End Sub)
+    キー(f, Keys.Control Or Keys.ControlKey)
+    f.btnF08.PerformClick()
+    f.Close()
+    Assert.Empty(msgs)
+    Assert.Equal(2L, 作業ファイル行数("交付決定通知書明細", bc))
+    Assert.StartsWith("プレミアム付商品券購入引換券" & vbTab & "print", Access.Application.Printed(n))
   End Sub
 
   <Fact>
