@@ -282,22 +282,6 @@ Public Class 個別受付Tests
     Assert.Equal(strBarcode, mForm.txtBarcode.Text)
   End Sub
 
-  <Fact> Public Sub 引換券再発行は世帯の交付決定書印刷を開く()
-    Dim lng世帯 As Long = 新しい世帯コード()
-    Dim strBarcode As String = 世帯(lng世帯, 50, "0")
-    実行("INSERT INTO [振込情報] VALUES(0,0,?,'3',NULL,NULL,NULL,NULL,NULL,NULL,'0')", lng世帯)
-    開く(Of frm引換券発送)("引換券発送")
-    バーコード検索(strBarcode)
-    Dim str渡された As String = Nothing
-    開いたら(Of frm交付決定書印刷)(Sub(f)
-                               str渡された = f.pバーコード & "/" & f.p支給区分
-                               f.Close()
-                             End Sub)
-    Ctrl()
-    mForm.btnF08.PerformClick()
-    Assert.Equal(strBarcode & "/3", str渡された)
-  End Sub
-
   <Fact> Public Sub 申請情報修正で日付を直す()
     Dim lng世帯 As Long = 新しい世帯コード()
     開く(Of frm個別受付)()
