@@ -1,4 +1,8 @@
-''' <summary>申請勧奨通知書の印刷画面。</summary>
+''' <summary>申請勧奨通知書 の印刷画面: 申請書を発送して期間内に受付のない世帯への申請勧奨通知書。</summary>
 Public Class frm申請勧奨通知書
-    Inherits frm受付系画面ベース
+    Inherits frm通知書印刷ベース
+
+    Public Sub New()
+        MyBase.New("申請勧奨通知書", 1)
+    End Sub
 End Class

@@ -1,4 +1,8 @@
-''' <summary>返金依頼書の印刷画面。</summary>
+''' <summary>返金依頼書 の印刷画面: 返金対象に登録された世帯への返金依頼書。</summary>
 Public Class frm返金依頼書
-    Inherits frm受付系画面ベース
+    Inherits frm通知書印刷ベース
+
+    Public Sub New()
+        MyBase.New("返金依頼書", 10)
+    End Sub
 End Class

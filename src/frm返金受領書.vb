@@ -1,4 +1,8 @@
-''' <summary>返金受領書の印刷画面。</summary>
+''' <summary>返金受領書 の印刷画面: 返金を受けた世帯への返金受領書。</summary>
 Public Class frm返金受領書
-    Inherits frm受付系画面ベース
+    Inherits frm通知書印刷ベース
+
+    Public Sub New()
+        MyBase.New("返金受領書", 18)
+    End Sub
 End Class
