@@ -144,6 +144,7 @@ Public Class 一覧帳票Tests
   <InlineData(GetType(frm返金受領書), "", "期間の開始日が入力されていません")>
   <InlineData(GetType(frm振込データ出力), "令和6年7月1日", "該当する給付情報がありませんでした。")>
   <InlineData(GetType(frm日別進捗一覧), "令和6年8月1日", "期間の終了日に開始日以前の日付が指定されています")>
+  <InlineData(GetType(frm状況監視), "令和6年7月1日", "該当する給付情報がありませんでした。")>
   Public Sub 期間が空か逆か該当がなければ知らせて何も出さない(t As Type, str開始 As String, strメッセージ As String)
     Dim n As Integer = Access.Application.Printed.Count + Excel.Application.Printed.Count
     Using frm As frm一覧印刷ベース = 画面(t)

@@ -150,7 +150,7 @@ Namespace ADODB
                 mCon.Open()
                 Return
             End If
-            Dim b As New MySqlConnector.MySqlConnectionStringBuilder With {.Server = source.Split(","c)(0).Split("\"c)(0), .AllowUserVariables = True, .IgnorePrepare = False, .CharacterSet = "utf8mb4"}
+            Dim b As New MySqlConnector.MySqlConnectionStringBuilder With {.Server = source.Split(","c)(0).Split("\"c)(0), .AllowUserVariables = True, .CharacterSet = "utf8mb4"}
             If source.Contains(",") Then b.Port = CUInt(source.Split(","c)(1))
             If kv.TryGetValue("Initial Catalog", v) OrElse kv.TryGetValue("Database", v) Then b.Database = v
             If kv.TryGetValue("User ID", v) OrElse kv.TryGetValue("UID", v) Then b.UserID = v
@@ -208,8 +208,6 @@ Namespace ADODB
                         dp.Value = If(p.Value Is Nothing OrElse IsDBNull(p.Value), DBNull.Value, Coerce(p))
                         cmd.Parameters.Add(dp)
                     Next
-                    ' prepared, so that values are not escaped with backslashes (NO_BACKSLASH_ESCAPES)
-                    If params.Count > 0 Then cmd.Prepare()
                 End If
                 Using r As DbDataReader = cmd.ExecuteReader()
                     Do While r.FieldCount = 0 AndAlso r.NextResult()
