@@ -489,4 +489,32 @@ Partial Public Class frm個別受付
     End Function
 #End Region
 
+#Region "口座情報入力の画面に共通"
+    ''' <summary>口座欄を出し、登録できる給付方法を supplyWay に限る（Nothing は三つから選ぶ）。</summary>
+    Protected Sub InitializeControlsBankEntry(ByVal strTitle As String, ByVal supplyWay As RadioButton)
+        Me.Text = GetModeTitleText(gSystemMode) & "　" & strTitle
+        btnAccept.Text = "口座情報" & vbLf & "入力"
+        pnlBankInfo.Visible = True
+        For Each rdo As RadioButton In New RadioButton() {rdoSupplyWayBank, rdoSupplyWayPostOffice, rdoSupplyWayCash}
+            rdo.Enabled = supplyWay Is Nothing OrElse rdo Is supplyWay
+        Next
+    End Sub
+
+    ''' <summary>審査OKのあと、口座登録済みの修正、振込NGのあとの登録し直しで受け付ける。</summary>
+    Protected Sub DoSearch_SetControlBankEntry(ByVal supplyWay As RadioButton)
+        If supplyWay IsNot Nothing Then supplyWay.Checked = True
+        btnAccept.Enabled = ((m進捗状況I = ProgressCode.審査P And m審査結果I = InspectResultCode.審査OK) Or m進捗状況I = ProgressCode.口座登録P Or
+            (m進捗状況I = ProgressCode.振込P And m振込み結果I = TransferResultCode.振込NG)) And Not IsSearchOnly
+    End Sub
+
+    Protected Sub ActionAcceptBankEntry()
+        Dim ProgressValue As ProgressCode = GetValueProgress(ProgressCode.口座登録P)
+        If ProgressValue = ProgressCode.None Then Exit Sub
+        Dim data As New UpdateAcceptData
+        data.口座情報S = GetValueBankInfo(False, False)
+        If data.口座情報S Is Nothing OrElse AskSetProgress(ProgressValue, data) = False Then Exit Sub
+        UpdateDB(ProgressValue, data)
+    End Sub
+#End Region
+
 End Class

@@ -1,6 +1,4 @@
-''' <summary>
-''' 審査OKの世帯の給付方法と口座情報を登録する画面。frm現金支給はこれを継ぎ、給付方法を現金に決める。
-''' </summary>
+''' <summary>審査OKの世帯の給付方法と口座情報を登録する画面。frm現金支給はこれを継ぎ、給付方法を現金に決める。</summary>
 Public Class frm口座情報入力
     Inherits frm個別受付
 
@@ -12,28 +10,15 @@ Public Class frm口座情報入力
     End Property
 
     Protected Overrides Sub InitializeControls()
-        Me.Text = GetModeTitleText(gSystemMode) & "　口座情報入力"
-        btnAccept.Text = "口座情報" & vbLf & "入力"
-        pnlBankInfo.Visible = True
-        For Each rdo As RadioButton In New RadioButton() {rdoSupplyWayBank, rdoSupplyWayPostOffice, rdoSupplyWayCash}
-            rdo.Enabled = SupplyWay Is Nothing OrElse rdo Is SupplyWay
-        Next
+        InitializeControlsBankEntry("口座情報入力", SupplyWay)
     End Sub
 
     Protected Overrides Sub DoSearch_SetControl()
         MyBase.DoSearch_SetControl()
-        If SupplyWay IsNot Nothing Then SupplyWay.Checked = True
-        ' 審査OKのあと、口座登録済みの修正、振込NGのあとの登録し直し
-        btnAccept.Enabled = ((m進捗状況I = ProgressCode.審査P And m審査結果I = InspectResultCode.審査OK) Or m進捗状況I = ProgressCode.口座登録P Or
-            (m進捗状況I = ProgressCode.振込P And m振込み結果I = TransferResultCode.振込NG)) And Not IsSearchOnly
+        DoSearch_SetControlBankEntry(SupplyWay)
     End Sub
 
     Protected Overrides Sub ActionAccept(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim ProgressValue As ProgressCode = GetValueProgress(ProgressCode.口座登録P)
-        If ProgressValue = ProgressCode.None Then Exit Sub
-        Dim data As New UpdateAcceptData
-        data.口座情報S = GetValueBankInfo(False, False)
-        If data.口座情報S Is Nothing OrElse AskSetProgress(ProgressValue, data) = False Then Exit Sub
-        UpdateDB(ProgressValue, data)
+        ActionAcceptBankEntry()
     End Sub
 End Class
