@@ -55,6 +55,8 @@ Public Class frm一覧印刷ベース
     ''' <summary>印刷用作業ファイルに書く表と帳票名。空なら一覧表(Excel)に出す。</summary>
     Protected Overridable ReadOnly Property 作業表 As String = ""
     Protected Overridable ReadOnly Property 帳票名 As String = ""
+    ''' <summary>印刷した世帯の送付日を記録する列。空なら記録しない。</summary>
+    Protected Overridable ReadOnly Property 送付日列 As String = ""
 
     Protected Overridable Function 抽出SQL(値 As List(Of Object)) As String
         Return "SELECT " & 抽出列 & " FROM 定額給付情報 a LEFT JOIN " & TableRecipient("個人情報") & " d ON a.代表者番号 = d.個人番号" & 抽出条件(値) & " ORDER BY a.世帯コード"
@@ -187,5 +189,21 @@ Public Class frm一覧印刷ベース
             CloseDataBase()
         End Try
         ExecProc(strMDB & ".mdb", Me.Text)
+        If pMode = 0 AndAlso 送付日列 <> "" Then 記録(tbl, 送付日列 & " = ?", Today)
+    End Sub
+
+    ''' <summary>tbl の世帯(国籍区分の列があればその行)の定額給付情報を strSet で更新し、給付情報の履歴とともに一つのトランザクションで書く。</summary>
+    Protected Sub 記録(tbl As DataTable, strSet As String, ParamArray 値() As Object)
+        Dim b国籍 As Boolean = tbl.Columns.Contains("国籍区分")
+        Dim bln As Boolean = gobjDB.DbBeginTrans()
+        For Each r As DataRow In tbl.Rows
+            Dim p As New List(Of Object)(値) From {gSystemMode, CLng(r("世帯コード"))}
+            If b国籍 Then p.Add(CInt(r("国籍区分")))
+            bln = bln AndAlso gobjDB.DbExecute("UPDATE 定額給付情報 SET " & strSet & " WHERE 種別コード = ? AND 世帯コード = ?" & If(b国籍, " AND 国籍区分 = ?", ""), 60, p.ToArray) AndAlso
+                  gobjHistory.InsertHistoryProvision(gSystemMode, CLng(r("世帯コード")), HistoryAction.UPDATE)
+        Next
+        If bln AndAlso gobjDB.DbCommitTrans() Then Return
+        ShowErrorMessageDB("登録中にエラーが発生しました。", gobjDB.エラー内容, Me.Text)
+        gobjDB.DbRollbackTrans()
     End Sub
 End Class

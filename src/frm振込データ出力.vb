@@ -38,9 +38,6 @@ Public Class frm振込データ出力
         Dim strTemp As String = IO.Path.GetTempFileName()
         IO.File.WriteAllLines(strTemp, tbl.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Skip(2))), System.Text.Encoding.GetEncoding("shift_jis"))
         If Not ファイル保存(strTemp, "振込データ.csv", "CSVファイル(*.csv)|*.csv") Then Return
-        For Each r As DataRow In tbl.Rows
-            gobjDB.DbExecute("UPDATE 定額給付情報 SET 状態フラグ = ?, 振込み日 = ?, 振込み予定日 = ? WHERE 種別コード = ? AND 国籍区分 = ? AND 世帯コード = ?", 60,
-                             CInt(ProgressCode.振込データ作成P), d振込予定日, d振込予定日, gSystemMode, CInt(r("国籍区分")), CLng(r("世帯コード")))
-        Next
+        記録(tbl, "状態フラグ = ?, 振込み日 = ?, 振込み予定日 = ?", CInt(ProgressCode.振込データ作成P), d振込予定日, d振込予定日)
     End Sub
 End Class

@@ -2,9 +2,18 @@
 Public Class frm通知書印刷ベース
     Inherits frm一覧印刷ベース
 
-    Public Sub New(strTitle As String, int状態 As Integer)
+    Public Sub New(strTitle As String, int状態 As Integer, str送付日列 As String)
         MyBase.New(strTitle, "受付日", int状態)
+        m送付日列 = str送付日列
     End Sub
+
+    Private ReadOnly m送付日列 As String
+
+    Protected Overrides ReadOnly Property 送付日列 As String
+        Get
+            Return m送付日列
+        End Get
+    End Property
 
     Protected Overrides ReadOnly Property 抽出列 As String
         Get

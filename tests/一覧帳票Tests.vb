@@ -77,18 +77,21 @@ Public Class 一覧帳票Tests
   End Sub
 
   <Theory>
-  <InlineData(GetType(frm宛名ラベル印刷), 1, "発送日", "atena_sheet_s")>
-  <InlineData(GetType(frm申請勧奨通知書), 1, "発送日", "申請勧奨通知書")>
-  <InlineData(GetType(frm返金依頼書), 10, "返金対象登録日", "返金依頼書")>
-  <InlineData(GetType(frm返金受領書), 18, "返金日", "返金受領書")>
-  Public Sub 通知書とラベルは該当世帯を作業ファイルに書いて印刷する(t As Type, int状態 As Integer, str日付列 As String, str帳票 As String)
-    世帯(int状態, str日付列, #7/3/2024#)
+  <InlineData(GetType(frm宛名ラベル印刷), 1, "発送日", "atena_sheet_s", "")>
+  <InlineData(GetType(frm申請勧奨通知書), 1, "発送日", "申請勧奨通知書", "勧奨通知送付日")>
+  <InlineData(GetType(frm返金依頼書), 10, "返金対象登録日", "返金依頼書", "返金依頼書発送日")>
+  <InlineData(GetType(frm返金受領書), 18, "返金日", "返金受領書", "返金受領書発送日")>
+  Public Sub 通知書とラベルは該当世帯を作業ファイルに書いて印刷し通知書は送付日を記録する(t As Type, int状態 As Integer, str日付列 As String, str帳票 As String, str送付日列 As String)
+    Dim lng As Long = 世帯(int状態, str日付列, #7/3/2024#)
     世帯(int状態, str日付列, #8/3/2024#)
     Dim n As Integer = Access.Application.Printed.Count
     Using frm As frm一覧印刷ベース = 画面(t)
-      Assert.Empty(クリック(frm.cmdPreview))
+      Assert.Empty(クリック(frm.cmdPrint))
     End Using
-    Assert.Equal({str帳票 & vbTab & "preview" & vbTab & "1"}, Access.Application.Printed.Skip(n).ToArray)
+    Assert.Equal({str帳票 & vbTab & "print" & vbTab & "1"}, Access.Application.Printed.Skip(n).ToArray)
+    If str送付日列 = "" Then Return
+    Assert.Equal(Today, CDate(値("SELECT " & str送付日列 & " FROM 定額給付情報 WHERE 世帯コード = ?", lng)))
+    Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM 受付処理履歴_給付情報 WHERE 世帯コード = ? AND " & str送付日列 & " = ?", lng, Today)))
   End Sub
 
   <Fact> Public Sub 振込データは口座入力済みの世帯を書いて振込データ作成済みにする()
@@ -103,6 +106,7 @@ Public Class 一覧帳票Tests
     Assert.Equal({"1001,101,0,1234567,ﾃｽﾄ,15000"}, IO.File.ReadAllLines(strPath, System.Text.Encoding.GetEncoding("shift_jis")))
     Assert.Equal(7, CInt(値("SELECT 状態フラグ FROM 定額給付情報 WHERE 世帯コード = ?", lng)))
     Assert.Equal(Today.AddDays(3), CDate(値("SELECT 振込み予定日 FROM 定額給付情報 WHERE 世帯コード = ?", lng)))
+    Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM 受付処理履歴_給付情報 WHERE 世帯コード = ? AND 状態フラグ = 7", lng)))
   End Sub
 
   <Fact> Public Sub 振込予定日が今日なら出力しない()
