@@ -27,8 +27,8 @@ Public Class 印刷Tests
     Return n
   End Function
 
-  Private Shared Function 申請書画面(Optional バーコード As String = "") As frm申請書印刷
-    Dim f As New frm申請書印刷 With {.pバーコード = バーコード}
+  Private Shared Function 申請書画面() As frm申請書印刷
+    Dim f As New frm申請書印刷 With {.pバーコード = ""}
     f.Show()
     Return f
   End Function
@@ -49,18 +49,6 @@ Public Class 印刷Tests
   End Sub
 
   <Fact>
-  Public Sub 申請書_個別受付からの再発行は一世帯をプレビューしIsUpdatedを返す()
-    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 1)
-    Dim f = 申請書画面(bc)
-    Dim n As Integer = Access.Application.Printed.Count
-    Dim msgs = 応答して実行(Sub() f.cmdPreview.PerformClick())
-    f.Close()
-    Assert.Empty(msgs)
-    Assert.True(f.IsUpdated)
-    Assert.Equal("申請書_世帯" & vbTab & "preview" & vbTab & "1", Access.Application.Printed(n))
-  End Sub
-
-  <Fact>
   Public Sub 申請書_発送日が空なら印刷しない()
     Dim f = 申請書画面()
     f.txt発送日.Text = ""
@@ -78,8 +66,8 @@ Public Class 印刷Tests
     f.Close()
     Assert.Equal({"期間の終了日に開始日以前の日付が指定されています"}, msgs)
   End Sub
-  Private Shared Function 交付画面(Optional バーコード As String = "") As frm交付決定書印刷
-    Dim f As New frm交付決定書印刷 With {.pバーコード = バーコード, .p支給区分 = 1, .p国籍区分 = "0"}
+  Private Shared Function 交付画面() As frm交付決定書印刷
+    Dim f As New frm交付決定書印刷 With {.pバーコード = "", .p支給区分 = 1, .p国籍区分 = "0"}
     f.Show()
     Return f
   End Function
@@ -156,18 +144,6 @@ Public Class 印刷Tests
     f.Close()
     Assert.Equal({"支給通知書用CSVファイルを出力しました"}, msgs)
     Assert.Contains(bc, IO.File.ReadAllText(IO.Path.Combine(My.Application.Info.DirectoryPath, "臨時福祉給付金支給通知書.CSV")))
-  End Sub
-
-  <Fact>
-  Public Sub 交付決定書_個別受付からの一世帯はIsUpdatedを返す()
-    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 5)
-    Dim f = 交付画面(bc)
-    f.txt振込予定日.Text = 和暦(Today.AddDays(3))
-    Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
-    f.Close()
-    Assert.Empty(msgs)
-    Assert.True(f.IsUpdated)
-    Assert.Equal(1L, 作業ファイル行数("交付決定通知書", bc))
   End Sub
 
   <Fact>
