@@ -13,17 +13,11 @@ Public Class CDB
   End Property
 
   Public Function Connect(objIni As CIni情報) As Boolean
-    Try
-      mCon = New ADODB.Connection
-      With objIni
-        mCon.Open("Provider=SQLOLEDB;Data Source=" & .DB_Server & "," & .DB_Port & ";Initial Catalog=" & .DB_DatabaseU &
-                  ";User ID=" & .DB_User & ";Password=" & .DB_Password & ";")
-      End With
-      Return True
-    Catch ex As Exception
-      mstrエラー内容 = ex.Message
-      Return False
-    End Try
+    mCon = New ADODB.Connection
+    With objIni
+      Return 試行(Sub() mCon.Open("Provider=SQLOLEDB;Data Source=" & .DB_Server & "," & .DB_Port & ";Initial Catalog=" & .DB_DatabaseU &
+                                 ";User ID=" & .DB_User & ";Password=" & .DB_Password & ";"))
+    End With
   End Function
 
   Public Function RsSelect(strSql As String, ByRef objRecordSet As ADODB.Recordset, Optional intCommandTimeout As Integer = 30) As Boolean
