@@ -1,5 +1,6 @@
 ''' <summary>
-''' The calendar button beside a date box; its Click handler opens frmカレンダー.
+''' The calendar button beside a date box: a plain Button. The screen that holds it opens frmカレンダー
+''' from its Click (ChooseDate of frm受付系画面ベース).
 ''' </summary>
 Public Class ButtonCalendar
     Inherits Button

@@ -34,7 +34,7 @@ Partial Public Class frm個別受付
         Shown = 3
         Edited = 4
         Editable = Shown
-        Selected = Shown
+        Selected = Setting
     End Enum
 #End Region
 

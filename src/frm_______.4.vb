@@ -117,9 +117,8 @@ Partial Public Class frm交付決定書印刷
                     '2016/04/15追加
                     If optType1_3.Checked = True Then
                         dレイアウト = 2
-                        ' Layouts 2 and 3 force the detail fetch and output here even when
-                        ' optRepo1_2 is not selected. The branch for a non-empty pバーコード sets no
-                        ' such flag, so there it follows optRepo1_2 alone.
+                        ' Layouts 2 and 3 force the detail fetch and output even when optRepo1_2
+                        ' is not selected, here and in the branches for a non-empty pバーコード.
                         pMeisaiFlg = True
 
                         ' The denial flag turns layout 2 into layout 3, which selects the denial
@@ -155,6 +154,7 @@ Partial Public Class frm交付決定書印刷
 
                         If optType1_3.Checked = True Then
                             dレイアウト = 2
+                            pMeisaiFlg = True
 
                             If 不交付通知出力 Then
                                 dレイアウト = 3
@@ -176,6 +176,7 @@ Partial Public Class frm交付決定書印刷
 
                         If optType1_3.Checked = True Then
                             dレイアウト = 2
+                            pMeisaiFlg = True
                             If 不交付通知出力 Then
                                 dレイアウト = 3
                             End If

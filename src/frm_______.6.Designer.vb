@@ -26,9 +26,7 @@ Partial Class frm引換券返戻一括
         '
         'frm引換券返戻一括
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1018, 647)
         Me.Name = "frm引換券返戻一括"
         Me.Text = "引換券返戻一括"
         Me.ResumeLayout(False)

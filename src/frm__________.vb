@@ -307,26 +307,6 @@ Public Class frm引換券発送済一括更新
         ChooseDate(txtAcceptDate)
     End Sub
 
-    ''' <summary>
-    ''' 日付選択処理呼び出し.
-    ''' </summary>
-    ''' <param name="wTextDate">選択した日付を表示させるTextBox.</param>
-    Protected Sub ChooseDate(ByVal wTextDate As System.Windows.Forms.TextBox)
-        'カレンダーの初期日付は、編集中の日付があればそれ、なければ本日日付
-        Dim temp As String = wTextDate.Text.Trim()
-        Dim swnengetuhi As DateTime = System.DateTime.Now
-        Dim frm As New frmカレンダー()
-        If C日付.TryParse(temp, swnengetuhi) = True Then
-            frm.選択日付 = swnengetuhi
-        End If
-        If frm.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-            wTextDate.Text = C日付.和暦変換(frm.選択日付, "gy年M月d日")
-        End If
-        ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
-        frm.Dispose()
-        frm = Nothing
-    End Sub
-
     Private Sub btn戻る_Click(sender As Object, e As EventArgs) Handles btn戻る.Click
         Close()
     End Sub

@@ -63,7 +63,7 @@ Public Class frm一覧印刷ベース
     End Function
 
     ''' <summary>種別、受付場所(00 は全庁分)、状態、期間の条件。</summary>
-    Protected Function 抽出条件(値 As List(Of Object)) As String
+    Protected Overridable Function 抽出条件(値 As List(Of Object)) As String
         Dim s As String = " WHERE a.種別コード = ?"
         値.Add(gSystemMode)
         If d受付場所コード(cmb受付場所.SelectedIndex) <> "00" Then s &= " AND a.受付場所コード = ?" : 値.Add(d受付場所コード(cmb受付場所.SelectedIndex))

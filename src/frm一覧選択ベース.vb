@@ -58,7 +58,7 @@ Public Class frm一覧選択ベース
         Me.Tag = row.Cells(0).Value
     End Sub
 
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+    Protected Overridable Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         If dgvList.CurrentRow Is Nothing Then Return
         SetResult(dgvList.CurrentRow)
         Me.DialogResult = DialogResult.OK

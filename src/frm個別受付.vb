@@ -214,6 +214,7 @@ Partial Public Class frm個別受付
     Private Sub setBankInfoControls()
         pnlBank.Visible = rdoSupplyWayBank.Checked
         pnlPostOffice.Visible = rdoSupplyWayPostOffice.Checked
+        pnlCash.Visible = rdoSupplyWayCash.Checked
         Dim ro As Boolean = mIsBankInfoControlReadOnly
         For Each ctl As Control In New Control() {rdoBankItem0, rdoBankItem1, rdoBankItem4, txtBankNameNo, txtBranchNameNo, txtAccountNo, txtAccountName, txtBookNo0, txtBookNo1, txtBookAccountName}
             ctl.Visible = Not ro
@@ -287,6 +288,11 @@ Partial Public Class frm個別受付
     Private Sub dgvFamilyInfoCells_CollectionChanged(sender As Object, e As System.ComponentModel.CollectionChangeEventArgs)
         Dim cells As DataGridViewCellCollection = DirectCast(sender, DataGridViewCellCollection)
         If e.Action = System.ComponentModel.CollectionChangeAction.Add AndAlso cells.Count > dgvFamilyInfo.ColumnCount Then cells.RemoveAt(cells.IndexOf(DirectCast(e.Element, DataGridViewCell)) + 1)
+    End Sub
+
+    '日付選択ボタン処理
+    Private Sub btnAcceptDate_Click(sender As Object, e As EventArgs) Handles btnAcceptDate.Click
+        ChooseDate(txtAcceptDate)
     End Sub
 #End Region
 

@@ -65,11 +65,7 @@ Public Class frm受付一括更新
     End Sub
 
     Private Sub btnAcceptDate_Click(sender As Object, e As EventArgs) Handles btnAcceptDate.Click
-        Using frm As New frmカレンダー()
-            Dim dat As DateTime
-            If C日付.TryParse(txtAcceptDate.Text.Trim(), dat) Then frm.選択日付 = dat
-            If frm.ShowDialog(Me) = DialogResult.OK Then txtAcceptDate.Text = C日付.和暦変換(frm.選択日付, "gy年M月d日")
-        End Using
+        ChooseDate(txtAcceptDate)
     End Sub
 
     Private Sub btn戻る_Click(sender As Object, e As EventArgs) Handles btn戻る.Click

@@ -11,4 +11,8 @@ Public Class frm審査済一覧印刷
             Return "a.世帯コード, d.漢字氏名 AS 氏名, a.審査日, a.審査結果, a.給付額計, a.受付場所コード"
         End Get
     End Property
+
+    Protected Overrides Function 抽出条件(値 As List(Of Object)) As String
+        Return MyBase.抽出条件(値) & " AND a.審査結果 = '0'"
+    End Function
 End Class

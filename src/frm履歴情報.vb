@@ -17,12 +17,9 @@ Public Class frm履歴情報
         ShowHistory()
     End Sub
 
-    Protected Overrides Sub SetResult(ByVal row As DataGridViewRow)
-    End Sub
-
-    Private Sub btnShow_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+    ''' <summary>表示: 入力したバーコードの履歴を出し、画面は閉じません。</summary>
+    Protected Overrides Sub btnOK_Click(sender As Object, e As EventArgs)
         ShowHistory()
-        Me.DialogResult = DialogResult.None
     End Sub
 
     Private Sub ShowHistory()

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 振込データの出力画面: 口座情報登録日が期間内の口座情報入力済みの世帯の振込データを書き、
+''' 振込データの出力画面: 口座情報登録日が期間内の口座情報入力済みの世帯のうち、削除されていない口座へ振り込む世帯の振込データを書き、
 ''' 振込データ作成済み(状態フラグ 7)として振込み日・振込み予定日に振込予定日を記録する。
 ''' </summary>
 Public Class frm振込データ出力
@@ -17,7 +17,7 @@ Public Class frm振込データ出力
     Protected Overrides Function 抽出SQL(値 As List(Of Object)) As String
         Return "SELECT a.世帯コード, a.国籍区分, b.金融機関コード, b.支店コード, b.口座種類コード, b.口座番号, b.口座名義人カナ, a.給付額計" &
                " FROM 定額給付情報 a INNER JOIN 振込情報 b ON a.世帯コード = b.世帯コード AND a.種別コード = b.種別コード AND a.国籍区分 = b.国籍区分" &
-               抽出条件(値) & " ORDER BY b.金融機関コード, b.支店コード, a.世帯コード"
+               抽出条件(値) & " AND b.支給方法区分 IN ('1','2') AND (b.削除フラグ = '0' OR b.削除フラグ IS NULL) ORDER BY b.金融機関コード, b.支店コード, a.世帯コード"
     End Function
 
     Protected Overrides Function 出力前(pMode As Integer) As Boolean

@@ -82,6 +82,36 @@ Public Class メニューTests
     End Try
   End Sub
 
+  <Fact> Public Sub 処理履歴参照は閉じずにバーコードごとの履歴を次々に表示する()
+    Dim lng世帯() As Long = {新しい世帯コード(), 新しい世帯コード()}
+    For Each lng As Long In lng世帯
+      実行("INSERT INTO [定額給付情報] ([種別コード],[国籍区分],[世帯コード],[バーコード],[状態フラグ]) VALUES (0,0,?,?,1)", lng, "6" & lng)
+      実行("INSERT INTO [受付処理履歴_給付情報] ([種別コード],[国籍区分],[世帯コード],[履歴番号],[状態フラグ]) VALUES (0,0,?,1,1)", lng)
+    Next
+    Dim bln表示中 As Boolean = False, str世帯 As String = Nothing
+    Using f As frmメインメニュー = メニュー()
+      開いたら(Of frm履歴情報)(Sub(h)
+                            Dim txt As TextBox = h.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of TextBox).Single
+                            For Each strBarcode As String In {"6" & lng世帯(0), "6999999999999", "6" & lng世帯(1)}
+                              txt.Text = strBarcode
+                              DirectCast(h.AcceptButton, Button).PerformClick()
+                            Next
+                            ' still open once the clicks are done with
+                            開いたら(Of frm履歴情報)(Sub(h2)
+                                                  bln表示中 = True
+                                                  Dim dgv As DataGridView = h2.Controls.OfType(Of DataGridView).Single
+                                                  str世帯 = CStr(dgv.Rows(0).Cells(dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.HeaderText = "世帯コード").Index).Value)
+                                                  h2.Close()
+                                                End Sub)
+                          End Sub)
+      応答する(DialogResult.OK)
+      f.cmd履歴参照.PerformClick()
+    End Using
+    Assert.Equal({"該当する給付情報がありません。"}, メッセージ)
+    Assert.True(bln表示中)
+    Assert.Equal(lng世帯(1).ToString, str世帯)
+  End Sub
+
   <Fact> Public Sub 受付を開く間はメニューが隠れ戻ると出て終了で閉じる()
     Dim bln開いた As Boolean = False
     Dim blnメニュー表示 As Boolean = True

@@ -83,7 +83,24 @@ Public Class 一括Tests
         Assert.Equal(int後, CInt(列("状態フラグ", lng世帯)))
         Assert.Equal(#8/1/2024#, CDate(列(str日付列, lng世帯)))
         If str列 <> "" Then Assert.Equal(str値, 列(str列, lng世帯).ToString)
+        ' a returned application was not received
+        If str日付列 = "返戻日" Then Assert.True(IsDBNull(列("受付日", lng世帯)) AndAlso IsDBNull(列("受付場所コード", lng世帯)) AndAlso IsDBNull(列("受付端末", lng世帯)))
         Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM [受付処理履歴_給付情報] WHERE [世帯コード]=? AND [状態フラグ]=?", lng世帯, int後)))
+      Next
+    Finally
+      frm.Close()
+    End Try
+  End Sub
+
+  <Theory>
+  <InlineData("未発送")>
+  <InlineData("引換券返戻")>
+  <InlineData("引換券未発送")>
+  Public Sub 登録と戻るのボタンは画面の中にある(strScreen As String)
+    Dim frm As Form = 画面(strScreen)
+    Try
+      For Each strButton As String In {"btn登録", "btn戻る"}
+        Assert.True(frm.ClientRectangle.Contains(部品(Of Button)(frm, strButton).Bounds), strButton)
       Next
     Finally
       frm.Close()

@@ -57,6 +57,7 @@ Public Class 一覧帳票Tests
     Dim strPath As String = IO.Path.Combine(mフォルダ, "受付" & m場所 & ".xls")
     保存先.Enqueue(strPath)
     Using frm = 画面(GetType(frm受付状況印刷), "審査OK")
+      Assert.Equal(1, frm.cmb受付場所.Items.Cast(Of String).Count(Function(s) s = "全庁分"))
       frm.cmdSave.PerformClick()
     End Using
     Dim 表 As List(Of String) = 行(strPath)
@@ -68,12 +69,16 @@ Public Class 一覧帳票Tests
 
   <Fact> Public Sub 審査済一覧は審査OKの世帯をExcelで印刷する()
     Dim lng As Long = 世帯(5, "審査日", #7/3/2024#)
+    Dim lngNG As Long = 世帯(5, "審査日", #7/3/2024#)
+    実行("UPDATE 定額給付情報 SET 審査結果 = CASE WHEN 世帯コード = ? THEN '0' ELSE '1' END WHERE 世帯コード IN (?, ?)", lng, lng, lngNG)
     Using frm = 画面(GetType(frm審査済一覧印刷))
       Assert.Empty(クリック(frm.cmdPrint))
     End Using
     Dim str記録() As String = Excel.Application.Printed.Last.Split(ControlChars.Tab)
     Assert.Equal("print", str記録(2))
-    Assert.StartsWith(lng & "|氏名" & lng & "|", 行(str記録(0))(5))
+    Dim 表 As List(Of String) = 行(str記録(0))
+    Assert.Equal(6, 表.Count)
+    Assert.StartsWith(lng & "|氏名" & lng & "|", 表(5))
   End Sub
 
   <Theory>
@@ -96,6 +101,11 @@ Public Class 一覧帳票Tests
 
   <Fact> Public Sub 振込データは口座入力済みの世帯を書いて振込データ作成済みにする()
     Dim lng As Long = 世帯(6, "口座情報登録日", #7/3/2024#)
+    ' paid in cash, and paid to a deleted account: neither is transferred
+    Dim lng現金 As Long = 世帯(6, "口座情報登録日", #7/3/2024#)
+    実行("UPDATE 振込情報 SET 支給方法区分 = '3', 金融機関コード = NULL, 支店コード = NULL, 口座番号 = NULL WHERE 世帯コード = ?", lng現金)
+    Dim lng削除 As Long = 世帯(6, "口座情報登録日", #7/3/2024#)
+    実行("UPDATE 振込情報 SET 削除フラグ = '1' WHERE 世帯コード = ?", lng削除)
     Dim strPath As String = IO.Path.Combine(mフォルダ, "振込" & m場所 & ".csv")
     保存先.Enqueue(strPath)
     Using frm = DirectCast(画面(GetType(frm振込データ出力)), frm振込データ出力)
@@ -107,6 +117,7 @@ Public Class 一覧帳票Tests
     Assert.Equal(7, CInt(値("SELECT 状態フラグ FROM 定額給付情報 WHERE 世帯コード = ?", lng)))
     Assert.Equal(Today.AddDays(3), CDate(値("SELECT 振込み予定日 FROM 定額給付情報 WHERE 世帯コード = ?", lng)))
     Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM 受付処理履歴_給付情報 WHERE 世帯コード = ? AND 状態フラグ = 7", lng)))
+    Assert.Equal(0, CInt(値("SELECT COUNT(*) FROM 定額給付情報 WHERE 世帯コード IN (?, ?) AND (状態フラグ <> 6 OR 振込み日 IS NOT NULL)", lng現金, lng削除)))
   End Sub
 
   <Fact> Public Sub 振込予定日が今日なら出力しない()

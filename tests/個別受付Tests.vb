@@ -75,6 +75,7 @@ Public Class 個別受付Tests
     mForm.rdoSupplyWayCash.Checked = True
     mForm.dgvFamilyInfo.CurrentCell = mForm.dgvFamilyInfo(1, 1)
     Application.DoEvents()
+    Assert.True(mForm.chkDecline.Enabled)
     mForm.chkDecline.Checked = True
     応答する(DialogResult.Yes)
     mForm.btnAccept.PerformClick()
@@ -87,6 +88,17 @@ Public Class 個別受付Tests
     Assert.Equal(10000, CInt(値("SELECT [給付額計] FROM [定額給付情報] WHERE [世帯コード]=?", lng世帯)))
     Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM [受付処理履歴_振込情報] WHERE [世帯コード]=?", lng世帯)))
     Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM [受付処理履歴_個人情報] WHERE [個人番号]=?", lng世帯 * 10 + 1)))
+  End Sub
+
+  <Fact> Public Sub カレンダーで選んだ日が受付日になる()
+    開く(Of frm個別受付)()
+    バーコード検索(世帯(新しい世帯コード(), 1))
+    開いたら(Of frmカレンダー)(Sub(f)
+                             f.Controls.OfType(Of MonthCalendar).Single.SetDate(#7/1/2024#)
+                             DirectCast(f.AcceptButton, Button).PerformClick()
+                           End Sub)
+    mForm.btnAcceptDate.PerformClick()
+    Assert.Equal("令和6年7月1日", mForm.txtAcceptDate.Text)
   End Sub
 
   <Fact> Public Sub 代理人申請は一人だけ()
@@ -168,11 +180,13 @@ Public Class 個別受付Tests
     バーコード検索(世帯(lng世帯, 4))
     mForm.dgvFamilyInfo.CurrentCell = mForm.dgvFamilyInfo(1, 1)
     Application.DoEvents()
+    Assert.True(mForm.chkRescission.Enabled)
     mForm.chkRescission.Checked = True
     応答する(DialogResult.Yes)
     mForm.btnAccept.PerformClick()
     Assert.Contains("個人不支給を登録しました。", メッセージ)
     Assert.Equal("9", 値("SELECT [定額給付辞退フラグ] FROM PremJ.[個人情報] WHERE [個人番号]=?", lng世帯 * 10 + 1))
+    Assert.Equal(10000, CInt(値("SELECT [給付額計] FROM [定額給付情報] WHERE [世帯コード]=?", lng世帯)))
   End Sub
 
   <Theory>

@@ -76,6 +76,24 @@ Public Class 単一工程Tests
     Assert.Equal(1, CInt(値("SELECT COUNT(*) FROM [受付処理履歴_給付情報] WHERE [世帯コード]=?", lng世帯)))
   End Sub
 
+  <Fact> Public Sub 返金口座登録で銀行振込を選ぶと口座の欄に入力でき返金口座を登録する()
+    Dim lng世帯 As Long = 開いて表示("frm返金口座登録", 10, "0", "0")
+    mForm.rdoSupplyWayBank.Checked = True
+    Application.DoEvents()
+    ' what a click on the account box hits
+    Dim p As Point = mForm.pnlBankInfo.PointToClient(mForm.txtAccountNo.PointToScreen(New Point(2, 2)))
+    Assert.Same(mForm.pnlBank, mForm.pnlBankInfo.GetChildAtPoint(p, GetChildAtPointSkip.Invisible))
+    mForm.rdoBankItem1.Checked = True
+    mForm.txtBankNameNo.Text = "1001"
+    mForm.txtBranchNameNo.Text = "101"
+    mForm.txtAccountNo.Text = "7654321"
+    mForm.txtAccountName.Text = "ｼｹﾝ ｲﾁ"
+    応答する(DialogResult.Yes)
+    mForm.btnAccept.PerformClick()
+    Assert.Equal(16, CInt(値("SELECT [状態フラグ] FROM [定額給付情報] WHERE [世帯コード]=?", lng世帯)))
+    Assert.Equal(7654321, CInt(値("SELECT [口座番号] FROM [返金口座情報] WHERE [世帯コード]=?", lng世帯)))
+  End Sub
+
   <Theory>
   <InlineData("frm審査OK", 1, Nothing, Nothing)>
   <InlineData("frm返戻", 5, "0", Nothing)>

@@ -114,8 +114,10 @@ Public Class 印刷Tests
     Assert.StartsWith("プレミアム付商品券購入引換券" & vbTab & "preview", Access.Application.Printed(n))
   End Sub
 
-  <Fact>
-  Public Sub 交付決定書_引換券発送のCtrlF8は発送済の世帯の引換券を作業ファイルで再印刷する()
+  <Theory>
+  <InlineData(False)>
+  <InlineData(True)>
+  Public Sub 交付決定書_引換券発送のCtrlF8は発送済の世帯の引換券を作業ファイルで再印刷する(bln合計 As Boolean)
     Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 50)
     実行("UPDATE 振込情報 SET 支給方法区分 = '3' WHERE 世帯コード = ?", hc)
     Dim f As New frm引換券発送 With {.FormNameText = "引換券発送"}
@@ -124,6 +126,7 @@ Public Class 印刷Tests
     キー(f.txtBarcode, Keys.Enter)
     Dim n As Integer = Access.Application.Printed.Count, msgs As List(Of String) = Nothing
     開いたら(Of frm交付決定書印刷)(Sub(p)
+                               If bln合計 Then p.optRepo1_1.Checked = True
                                msgs = 応答して実行(Sub() p.cmdRePrint.PerformClick())
                                p.Close()
                              End Sub)

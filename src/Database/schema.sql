@@ -187,7 +187,6 @@ INSERT INTO 項目名 (項目種別コード, キー１, キー２, 翻訳１, �
  ('A2','1','0','20240101',NULL,NULL,NULL,NULL),
  ('A3','1','0','男',NULL,NULL,NULL,NULL),
  ('A3','2','0','女',NULL,NULL,NULL,NULL),
- ('A4','00','0','全庁分',NULL,NULL,NULL,NULL),
  ('A4','01','0','本庁',NULL,NULL,NULL,NULL),
  ('A4','02','0','北支所',NULL,NULL,NULL,NULL),
  ('A5','1','0','対象','10000',NULL,NULL,NULL),
