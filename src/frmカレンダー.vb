@@ -14,6 +14,8 @@ Public Class frmカレンダー
         Me.StartPosition = FormStartPosition.CenterParent
         Me.MaximizeBox = False
         Me.MinimizeBox = False
+        ' Mono's MonthCalendar draws no day numbers at the default 8.25pt; at 8pt it draws them.
+        calMain.Font = New Font(calMain.Font.FontFamily, 8)
         Me.Controls.Add(calMain)
         btnOK.Location = New Point(8, calMain.Bottom + 8)
         btnCancel.Location = New Point(btnOK.Right + 8, btnOK.Top)
