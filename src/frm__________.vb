@@ -16,6 +16,9 @@ Public Class frm引換券発送済一括更新
             Return "引換券発送済"
         End Get
     End Property
+
+    ''' <summary>UpdateAll が受付日・受付場所コード・受付端末を（空なら）記録するか。受付ではない工程は False。</summary>
+    Protected Overridable ReadOnly Property Is受付記録 As Boolean = True
 #End Region
 
 #Region "Overrides Sub"
@@ -193,7 +196,7 @@ Public Class frm引換券発送済一括更新
             ' Single quotes are doubled so the value stays inside its literal, and the N prefix
             ' keeps the terminal name in Unicode.
             wSQL += ", [受付端末] = N'" & gobjIni情報.端末名称.Replace("'", "''") & "'"
-        Else
+        ElseIf Is受付記録 Then
             ' Without force受付, the reception date, place and terminal are filled only where NULL,
             ' so an earlier reception is kept.
             wSQL += ", [受付日] = (CASE WHEN [受付日] IS NULL THEN " & CDB.To日付型(txtAcceptDate.Text.Trim()) & " ELSE [受付日] END)"

@@ -35,15 +35,15 @@ Public Class frm返戻一括更新
         Return intProgress <= ProgressCode.再発送P
     End Function
 
-    ''' <summary>返戻は受付ではないので、受付日・受付場所コード・受付端末には触れず、状態と返戻日だけを書きます。</summary>
+    ''' <summary>返戻は受付ではないので、受付日・受付場所コード・受付端末はそのままにします。</summary>
+    Protected Overrides ReadOnly Property Is受付記録 As Boolean
+        Get
+            Return False
+        End Get
+    End Property
+
     Protected Overrides Function UpdateAll() As Boolean
-        For i As Integer = 0 To dgv一覧.RowCount - 1
-            If Not HasRowData(dgv一覧, i) Then Continue For
-            Dim data As DataInfo = CType(dgv一覧.Rows(i).Tag, DataInfo)
-            If Not gobjDB.DbExecute("UPDATE " & TableAccept("定額給付情報") & " SET [状態フラグ] = ?, " & Update_SetOptional() & " WHERE [種別コード] = ? AND [国籍区分] = ? AND [世帯コード] = ?", 60,
-                                    CInt(ProgressCode.返戻P), gSystemMode, data.国籍区分I, data.世帯コードL) Then Return False
-        Next
-        Return True
+        Return UpdateAll(ProgressCode.返戻P)
     End Function
 
     Protected Overrides Function Update_SetOptional() As String
