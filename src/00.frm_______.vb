@@ -533,9 +533,9 @@ Partial Public Class frm交付決定書印刷
                 If d支給 = 0 Then
                     strSQLs = strSQLs & " LEFT JOIN "
                     strSQLs = strSQLs & " " & 受付ＤＢ物理名 & "銀行マスタ c "
-                    ' This join converts the transfer codes to text and compares them against the
-                    ' master codes as text.
-                    strSQLs = strSQLs & " ON c.銀行コード = CAST(b.金融機関コード AS varchar(4)) AND c.支店コード = CAST(b.支店コード AS varchar(3)) "
+                    ' The bank master codes are cast to numbers here, so a master code stored with
+                    ' leading zeros, such as '0005', still matches a transfer code of 5.
+                    strSQLs = strSQLs & " ON b.金融機関コード = CAST(c.銀行コード AS smallint) AND b.支店コード = CAST(c.支店コード AS int) "
                 End If
 
                 strSQL = strSQLs
@@ -955,19 +955,20 @@ Partial Public Class frm交付決定書印刷
                                     DATA.みなし扶養 = CInt(idx("みなし扶養").Value) = 1
                                 End If
                         End Select
-                        dKyuufuData.Add(DATA)
-                        job_msg.Text = "出力データ取得中(" & iListCount & "件)..."
-                        Application.DoEvents()
                         ' The 5,000-row limit applies only when neither CSV nor PDF is checked.
-                        ' The check runs after the row has been added, using the zero-based
+                        ' The check runs before the row is added, using the zero-based
                         ' counter. Rows already read stay in dKyuufuData and the function still
                         ' returns True.
                         If (chkCSV.Checked = False And chkPDF.Checked = False) Then   '確定時は行わない
                             If iListCount > 4999 Then
                                 ShowErrorMessageCommon("一度に印刷できるのは5,000件までです。それ以上は複数回に分けて印刷してください")
+                                iListCount = iListCount - 1
                                 Exit Do
                             End If
                         End If
+                        dKyuufuData.Add(DATA)
+                        job_msg.Text = "出力データ取得中(" & iListCount & "件)..."
+                        Application.DoEvents()
 
                         .MoveNext()
                     Loop
