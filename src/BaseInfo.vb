@@ -409,6 +409,7 @@ Public Class C受付履歴管理
             bolSuccess = gobjDB.DbBeginTrans()
             If bolSuccess = False Then
                 mErrorMessage = gobjDB.エラー内容
+                Return False
             End If
         End If
         ' Clears every history table listed in TABLE_NAME_HISTORY, in enum order, and stops at the
@@ -702,9 +703,13 @@ Public Class C受付履歴管理
 
         If bolSuccess = False Then Return Nothing
 
-        ' If the household has no person rows, recList is empty. The condition is then empty, and
-        ' the select returns every row of the person history table.
-        strHistorySql = getSqlHistorySelect(HistoryTable.個人情報, recList)
+        ' If the household has no person rows, recList is empty. The select is then given a
+        ' condition that matches no row of the person history table.
+        If recList.Count = 0 Then
+            strHistorySql = getSqlHistorySelect(HistoryTable.個人情報, "1=0")
+        Else
+            strHistorySql = getSqlHistorySelect(HistoryTable.個人情報, recList)
+        End If
         recList.Clear()
         rsReturn = New Recordset
         bolSuccess = gobjDB.RsSelect(strHistorySql, rsReturn, 60)
