@@ -116,7 +116,7 @@ Public Class C日付
       End With
 
     Catch ex As Exception
-      Return dat日付.ToString
+      Return Convert.ToString(dat日付)
     End Try
 
   End Function
@@ -174,7 +174,7 @@ Public Class C日付
     Dim val10進数 As Integer = 0
     Dim val変換前 As String = val日付
     'YYYYMMDD形式>>スラッシュ入り
-    If Integer.TryParse(val日付, val10進数) Then
+    If 6 <= val日付.Length AndAlso Integer.TryParse(val日付, val10進数) Then
       ' Inserting at 6 before 4 keeps the first index on the original text: "20200501" becomes
       ' "2020/05/01".
       val変換前 = val変換前.Insert(6, "/")
@@ -222,11 +222,11 @@ Public Class C日付
             End If
             intYYYY += 追加年
             Dim intMM As Integer = 1
-            If 2 < mat年月日.Groups.Count Then
+            If mat年月日.Groups(2).Success Then
               intMM = Integer.Parse(mat年月日.Groups(2).Value)
             End If
             Dim intDD As Integer = 1
-            If 3 < mat年月日.Groups.Count Then
+            If mat年月日.Groups(3).Success Then
               intDD = Integer.Parse(mat年月日.Groups(3).Value)
             End If
             ' Builds the date in the Heisei era, whose number is in row 2 of column 3.
