@@ -124,6 +124,7 @@ Partial Public Class frm支給状況印刷
 					d受付場所名(W_Count) = CDB.NullToSpace(.Fields("翻訳１").Value).ToString
 					.MoveNext()
 				Loop
+				.Close()
 			End With
 		End If
 		受付場所情報取得 = RtnData
@@ -180,7 +181,7 @@ Partial Public Class frm支給状況印刷
 			chk1_1_1.Checked = False
 			chk1_1_1.Enabled = False
 		Else
-			chk1_1_1.Enabled = True
+			chk1_1_1.Enabled = chk1_1.Checked
 		End If
 	End Sub
 	'--------------------------------------------------------------------------------------------------------------------
