@@ -153,6 +153,9 @@ Partial Public Class frm支給状況印刷
         Exit Sub
 ErrorHandle:
         On Error GoTo 0
+        xls.Dispose()
+        xls = Nothing
+        ShowErrorMessageCommon("印刷ﾃﾞｰﾀ用ファイルを開けません。", "印刷", MessageBoxIcon.Hand)
     End Sub
 
 End Class
