@@ -122,9 +122,10 @@ Partial Public Class frm交付決定書印刷
             End If
 
             ' The postal code must be at least 7 characters long, or Substring throws. For
-            ' example, "1234567" becomes "123-4567". This also applies when the barcode was
-            ' skipped above.
-            dPrintData(i).郵便番号 = dPrintData(i).郵便番号.Substring(0, 3) & "-" & dPrintData(i).郵便番号.Substring(3, 4) '2019/09/4以降再度追加,filtering関数では追加できない
+            ' example, "1234567" becomes "123-4567". A blank postal code is left as it is.
+            If dPrintData(i).郵便番号.Trim <> "" Then
+                dPrintData(i).郵便番号 = dPrintData(i).郵便番号.Substring(0, 3) & "-" & dPrintData(i).郵便番号.Substring(3, 4) '2019/09/4以降再度追加,filtering関数では追加できない
+            End If
 
             '宛先変更
             ''送付先氏名がセットされていない場合は氏名から
@@ -170,7 +171,7 @@ Partial Public Class frm交付決定書印刷
             End If
 
             ' For example, 12000 becomes "12,000円".
-            dPrintData(i).給付額計 = Format(dKyuufuData(i).給付額計, "#,###,###") & "円"
+            dPrintData(i).給付額計 = Format(dKyuufuData(i).給付額計, "#,###,##0") & "円"
 
             dPrintData(i).口座名義人 = dKyuufuData(i).口座名義人カナ
 
