@@ -958,7 +958,7 @@ Public Class Cデータベース関連定義
         blnResult = gobjDB.DbBeginTrans()
         blnResult = gobjDB.DbExecute(strSql1, 60)
         If blnResult AndAlso Not String.IsNullOrEmpty(strSql2) Then
-            blnResult = gobjDB.DbExecute(strSql1, 60)
+            blnResult = gobjDB.DbExecute(strSql2, 60)
         End If
         If blnResult Then blnResult = gobjDB.DbCommitTrans()
         If Not blnResult Then gobjDB.DbRollbackTrans()
