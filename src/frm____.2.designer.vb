@@ -580,7 +580,7 @@ Partial Class frm個別受付
         Me.rdoSupplyWayPostOffice.Appearance = System.Windows.Forms.Appearance.Button
         Me.rdoSupplyWayPostOffice.BackgroundImage = My.Resources.Resources.ボタン120_30非選択
         Me.rdoSupplyWayPostOffice.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.rdoSupplyWayPostOffice.CheckedBackgroundImage = My.Resources.Resources.ボタン120_30非選択
+        Me.rdoSupplyWayPostOffice.CheckedBackgroundImage = My.Resources.Resources.ボタン120_30選択
         Me.rdoSupplyWayPostOffice.CheckedForeColor = System.Drawing.Color.Empty
         Me.rdoSupplyWayPostOffice.Cursor = System.Windows.Forms.Cursors.Hand
         Me.rdoSupplyWayPostOffice.FlatAppearance.CheckedBackColor = System.Drawing.Color.White
