@@ -545,6 +545,10 @@ Partial Public Class frm個別受付
                 frmTarget = Nothing
             End If
         Else
+            If m支給方法区分C < "0"c OrElse m支給方法区分C > "9"c Then
+                Me.ShowErrorMessageCommon("支給方法が選択されていません", Me.Text, MessageBoxIcon.Hand)
+                Exit Sub
+            End If
             If mFormState = FormState.Edited Then
                 If MessageBox.Show("編集後、保存されていない情報があります。" & vbCrLf & "変更を破棄して申請書の印刷を行いますか？", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then
                     result = False
