@@ -53,12 +53,11 @@ Partial Public Class frm個別受付
                 saveFileName = mバーコードS & ".jpg"
             Else
                 ' When the match is in a subfolder, saveDirectory stays empty and saveFileName
-                ' holds full paths, each followed by a newline. With one match, the Trim at
-                ' Process.Start removes that newline.
+                ' holds the first full path found.
                 Dim files() As String = GetFilesMostDeep(Me.SAVE_IMAGE_DIRECTRY_PATH, mバーコードS & ".jpg")
                 Dim bufFiles As String = String.Empty
                 For Each f As String In files
-                    bufFiles = bufFiles & f & System.Environment.NewLine
+                    If bufFiles = String.Empty Then bufFiles = f
                 Next f
 
                 If Not bufFiles = String.Empty Then saveFileName = bufFiles
@@ -73,10 +72,13 @@ Partial Public Class frm個別受付
                 Dim files() As String = GetFilesMostDeep(Me.SAVE_IMAGE_DIRECTRY_PATH, mバーコードS & ".tif")
                 Dim bufFiles As String = String.Empty
                 For Each f As String In files
-                    bufFiles = bufFiles & f & System.Environment.NewLine
+                    If bufFiles = String.Empty Then bufFiles = f
                 Next f
 
-                If Not bufFiles = String.Empty Then saveFileName = bufFiles
+                If Not bufFiles = String.Empty Then
+                    saveDirectory = String.Empty
+                    saveFileName = bufFiles
+                End If
             End If
 
             ' The message shows the recorded path, not the folder that was searched.
@@ -553,10 +555,11 @@ Partial Public Class frm個別受付
         If DirectCast(current.Tag, Boolean) = False Then Return
 
         ' Setting keeps the edit handlers from treating the loaded values as user edits. The state
-        ' is Shown afterwards, even if it was Edited before.
+        ' before the change is restored afterwards.
+        Dim lastState As FormState = mFormState
         mFormState = FormState.Setting
         Me.showPersonData(current.Index)
-        mFormState = FormState.Shown
+        mFormState = lastState
 
     End Sub
 
