@@ -64,6 +64,7 @@ Partial Public Class frm個別受付
         End Select
 
         If blnSuccess = False Then
+            setWait(False)
             Exit Sub
         End If
 
