@@ -93,6 +93,7 @@ Public Class frm引換券発送
             Dim data As New UpdateAcceptData
             UpdateDB(ProgressCode.引換券発送, data)
         End If
+        f.Dispose()
     End Sub
 
 End Class
