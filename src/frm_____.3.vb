@@ -178,9 +178,11 @@ Partial Public Class frm申請書印刷
                 ShowInformationMessage("申請書用CSVファイルを出力しました", cTitle)
             Else
                 ShowErrorMessageCommon("申請書用CSVファイルの出力時にエラーが発生しました", cTitle, MessageBoxIcon.Hand)
+                Me.Enabled = True
+                Exit Sub
             End If
             ' History is written only when the 60, reprint and suppress-history options are all
-            ' off. This happens whether or not the CSV write succeeded.
+            ' off. This happens only after the CSV write succeeded.
             If Not chk60.Checked And Not RePrint And Not chkSupplessHist.Checked Then
                 'SEQNOセット
                 SetSeqNo()
