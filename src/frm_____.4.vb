@@ -92,6 +92,7 @@ Partial Public Class frm申請書印刷
                 給付金区分Info(lngIndex).区分金額 = gobjDBRelate.GetDBInteger(mobjRecordSet.Fields("翻訳２").Value)
                 mobjRecordSet.MoveNext()
             Loop
+            mobjRecordSet.Close()
             mobjRecordSet = Nothing
         Else
             ' Without the category list nothing else is queried and False is returned.
@@ -120,6 +121,7 @@ Partial Public Class frm申請書印刷
 
                     mobjRecordSet.MoveNext()
                 Loop
+                mobjRecordSet.Close()
                 mobjRecordSet = Nothing
             End If
 
@@ -142,6 +144,7 @@ Partial Public Class frm申請書印刷
 
                     mobjRecordSet.MoveNext()
                 Loop
+                mobjRecordSet.Close()
                 mobjRecordSet = Nothing
             End If
         End If
@@ -167,6 +170,7 @@ Partial Public Class frm申請書印刷
 
                     mobjRecordSet.MoveNext()
                 Loop
+                mobjRecordSet.Close()
                 mobjRecordSet = Nothing
             End If
         End If
