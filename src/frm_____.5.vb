@@ -43,6 +43,7 @@ Partial Public Class frm申請書印刷
                 d続柄コード(intArrayIndex) = gobjDBRelate.GetDBString(rs.Fields("キー１").Value)
                 rs.MoveNext()
             Loop
+            rs.Close()
         End If
     End Function
 
