@@ -682,6 +682,8 @@ Partial Public Class frm申請書印刷
                                                 Else
                                                     mDBEdit = mDBEdit & "','0"
                                                 End If
+                                            Else
+                                                mDBEdit = mDBEdit & "','"
                                             End If
                                             mDBEdit = mDBEdit & "','"
                                         End If
