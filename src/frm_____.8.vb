@@ -317,6 +317,7 @@ Partial Public Class frm申請書印刷
                                          gobjDB.エラー内容, _
                                          "再発送日登録", _
                                          MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         '進捗状況
@@ -347,6 +348,7 @@ Partial Public Class frm申請書印刷
                                              gobjDB.エラー内容, _
                                              "再発送日登録", _
                                              MessageBoxIcon.Error)
+                Exit For
             End If
 
             ' Maximum equals the number of entries; the guard keeps Value from passing Maximum,
@@ -393,6 +395,7 @@ Partial Public Class frm申請書印刷
                                          gobjDB.エラー内容, _
                                          "再発送日登録", _
                                          MessageBoxIcon.Error)
+            Exit Sub
         End If
 
         For i = 0 To UBound(dPrintData)
@@ -441,6 +444,7 @@ Partial Public Class frm申請書印刷
                                              gobjDB.エラー内容, _
                                              "再発送日登録", _
                                              MessageBoxIcon.Error)
+                Exit For
             End If
 
             '履歴登録
@@ -457,6 +461,7 @@ Partial Public Class frm申請書印刷
                                                 gobjHistory.ErrorMessage, _
                                                 "再発送日登録", _
                                                 MessageBoxIcon.Error)
+                    Exit For
                 End If
             End If
         Next
