@@ -201,8 +201,8 @@ ErrorHandle:
         Dim objSheet As Microsoft.Office.Interop.Excel.Worksheet
 
 
-        ' Errors up to obtaining the first sheet go to ErrorHandle1, which only shows a message.
-        ' objExcel may still be Nothing there, so Quit must not run on that path.
+        ' Errors up to obtaining the first sheet go to ErrorHandle1, which releases what was
+        ' obtained and shows a message. objExcel may still be Nothing there, so Quit runs only if it exists.
         On Error GoTo ErrorHandle1
         objExcel = New Microsoft.Office.Interop.Excel.Application
         objBooks = objExcel.Workbooks
@@ -255,9 +255,16 @@ ErrorHandle:
         On Error GoTo 0
         Exit Sub '2007/09/12
 ErrorHandle2:
-        objExcel.Quit()
-        MRComObject(objExcel)
+        objBook.Close(False)
 ErrorHandle1:
+        MRComObject(objSheet)
+        MRComObject(objSheets)
+        MRComObject(objBook)
+        MRComObject(objBooks)
+        If objExcel IsNot Nothing Then
+            objExcel.Quit()
+            MRComObject(objExcel)
+        End If
         If pView = 1 Then
             ShowErrorMessageException("プレビュー時にエラーが発生しました", ErrorToString(Err.Number), "印刷")
         Else
@@ -320,6 +327,8 @@ ErrorHandle1:
         Dim stlist As List(Of String)
         Dim strMeisaiNo(,) As String
         Dim strKariTemp As String
+        Dim blnOpened As Boolean
+        Dim exSave As Exception
 
         xlsCreator = New XlsCreator
 
@@ -333,10 +342,10 @@ ErrorHandle1:
 
         With xlsCreator
             ' If OpenBook raises, control jumps to ErrorSave and the method returns with no
-            ' message. From the next line on, errors are not trapped.
+            ' message. Later errors also go to ErrorSave, which releases the creator and raises them again.
             On Error GoTo ErrorSave
             .OpenBook(dTempName, "")
-            On Error GoTo 0       'エラー処理の解除
+            blnOpened = True
 
             ' Height of the returned position is used as the sheet row of the template detail
             ' line. All RowCopy calls are offset from it.
@@ -579,37 +588,37 @@ ErrorHandle1:
                     If sumData(0) = 0 Then
                         .Cell("**入力済件数", 0, i2 + 1).Str = ""
                     Else
-                        .Cell("**入力済件数", 0, i2 + 1).Long = CInt(sumData(0))
+                        .Cell("**入力済件数", 0, i2 + 1).Value = sumData(0)
                     End If
 
                     If sumData(1) = 0 Then
                         .Cell("**入力済金額", 0, i2 + 1).Str = ""
                     Else
-                        .Cell("**入力済金額", 0, i2 + 1).Long = CInt(sumData(1))
+                        .Cell("**入力済金額", 0, i2 + 1).Value = sumData(1)
                     End If
 
                     If sumData(2) = 0 Then
                         .Cell("**振込ＯＫ件数", 0, i2 + 1).Str = ""
                     Else
-                        .Cell("**振込ＯＫ件数", 0, i2 + 1).Long = CInt(sumData(2))
+                        .Cell("**振込ＯＫ件数", 0, i2 + 1).Value = sumData(2)
                     End If
 
                     If sumData(3) = 0 Then
                         .Cell("**振込ＯＫ金額", 0, i2 + 1).Str = ""
                     Else
-                        .Cell("**振込ＯＫ金額", 0, i2 + 1).Long = CInt(sumData(3))
+                        .Cell("**振込ＯＫ金額", 0, i2 + 1).Value = sumData(3)
                     End If
 
                     If sumData(4) = 0 Then
                         .Cell("**振込ＮＧ件数", 0, i2 + 1).Str = ""
                     Else
-                        .Cell("**振込ＮＧ件数", 0, i2 + 1).Long = CInt(sumData(4))
+                        .Cell("**振込ＮＧ件数", 0, i2 + 1).Value = sumData(4)
                     End If
 
                     If sumData(5) = 0 Then
                         .Cell("**振込ＮＧ金額", 0, i2 + 1).Str = ""
                     Else
-                        .Cell("**振込ＮＧ金額", 0, i2 + 1).Long = CInt(sumData(5))
+                        .Cell("**振込ＮＧ金額", 0, i2 + 1).Value = sumData(5)
                     End If
 
                 End If
@@ -627,7 +636,10 @@ ErrorHandle1:
 
         Exit Sub
 ErrorSave:
+        exSave = Err.GetException()
+        xlsCreator.Dispose()
         On Error GoTo 0
+        If blnOpened Then Throw exSave
 
     End Sub
 
