@@ -248,13 +248,16 @@ Partial Public Class frm交付決定書印刷
                     sSelect += " c.銀行名, c.支店名, "
                 End If
                 sSelect += "d.漢字氏名, d.カナ氏名, d.生年月日, d.続柄コード, d.続柄名, d.通称名漢字, d.送付先宛名, "
-                sSelect += "d.送付先郵便番号, d.送付先住所１, d.送付先住所２, "
-                sSelect += "d.異動先郵便番号, d.異動先住所１, d.異動先住所２, "
+                sSelect += "d.送付先郵便番号, d.送付先住所１, d.送付先住所２, d.送付先住所コード, "
+                sSelect += "d.異動先郵便番号, d.異動先住所１, d.異動先住所２, d.異動先住所コード, "
                 sSelect += "d.現住所郵便番号, d.現住所１, d.現住所２, d.個人番号, d.現住所住所コード, "
                 sSelect += "d.定額給付額区分, d.子育て給付金フラグ, d.定額給付辞退フラグ, d.子育て給付辞退フラグ "
                 Select Case dJititaiData.市区町村名
                     Case "佐倉市", "富士宮市"
                         sSelect += ",d.[基準日住所１],d.[基準日住所２], d.本世帯コード  "
+                        If dJititaiData.市区町村名 = "佐倉市" Then
+                            sSelect += ",d.[住民区分] "
+                        End If
                     Case "船橋市"
                         If gSystemMode = cSystemMode.Teigaku Then
                             sSelect += "," + RQ物理名 + "ASFN_税非課(d.[被扶養者フラグ],d.[税区分],d.[定額給付額区分]) as 不支給区分 "
@@ -430,16 +433,17 @@ Partial Public Class frm交付決定書印刷
                             dtlKyuufuData.給付額区分 = IIf(IsDBNull(.Fields("子育て給付金フラグ").Value), 0, .Fields("子育て給付金フラグ").Value)
                             dtlKyuufuData.辞退フラグ = Val((NullToSpace(.Fields("子育て給付辞退フラグ").Value)).ToString)
                         End If
-                        dKyuufuData.Add(dtlKyuufuData)
                         If Me.chkCSV.Checked = False And Me.chkPDF.Checked = False Then
                             ' The cap applies only to direct printing, not to CSV or PDF output.
-                            ' The test runs after Add, so the loop stops with 5,001 records in
+                            ' The test runs before Add, so the loop stops with 5,000 records in
                             ' dKyuufuData and the function still returns True.
                             If lngLine > 4999 Then
                                 ShowErrorMessageCommon("一度に印刷できるのは5,000件までです。それ以上は複数回に分けて印刷してください")
+                                lngLine -= 1
                                 Exit Do
                             End If
                         End If
+                        dKyuufuData.Add(dtlKyuufuData)
                         ' The count shown is zero-based, so the first row displays 0件.
                         job_msg.Text = "出力データ取得中(" & lngLine & "件)..."
                         Application.DoEvents()
