@@ -55,6 +55,7 @@ Partial Public Class frm交付決定書印刷
                         pIdx += 1
                     End If
                     befNo = shikyuNo
+                    dPrintData(pIdx) = New PRINT_DATA()
                     ' There are 15 member slots (0 to 14). A 16th member in one group throws, and
                     ' the Catch ends the whole build.
                     dPrintData(pIdx).個人情報 = New PRINT_KOJIN(14) {}
@@ -123,7 +124,9 @@ Partial Public Class frm交付決定書印刷
                         End If
                     End If
                     ' This needs at least 7 characters. For example, "1234567" becomes "123-4567".
-                    dPrintData(pIdx).郵便番号 = dPrintData(pIdx).郵便番号.Substring(0, 3) & "-" & dPrintData(pIdx).郵便番号.Substring(3, 4)
+                    If dPrintData(pIdx).郵便番号.Trim() <> "" Then
+                        dPrintData(pIdx).郵便番号 = dPrintData(pIdx).郵便番号.Substring(0, 3) & "-" & dPrintData(pIdx).郵便番号.Substring(3, 4)
+                    End If
 
                     If dKyuufuData(cnt).送付先氏名.Trim().Length > 0 Then
                         If Len(dKyuufuData(cnt).送付先氏名) > 40 Then
@@ -317,7 +320,11 @@ Partial Public Class frm交付決定書印刷
 
             ' The last group never reaches the "new group" branch, so its key is set here.
             If dJititaiData.市区町村名 = "佐倉市" Then
-                dPrintData(pIdx).ソート = SetSort_佐倉市(dPrintData(pIdx))
+                If dPrintData(pIdx).支給人数 > 0 Or 不交付通知出力 Then
+                    dPrintData(pIdx).ソート = SetSort_佐倉市(dPrintData(pIdx))
+                Else
+                    pIdx -= 1
+                End If
             End If
             ' This leaves pIdx + 1 records.
             ReDim Preserve dPrintData(pIdx)
