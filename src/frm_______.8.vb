@@ -446,7 +446,7 @@ Public Class frm受付状況詳細印刷
                     .SheetNo = 1
                     For i = 65000 To dKensuu - 1
                         If i < dKensuu - 1 Then
-                            .RowCopy(pos(5).Height + i, pos(5).Height + i + 1)
+                            .RowCopy(pos(5).Height + i - 65000, pos(5).Height + i - 65000 + 1)
                         End If
                     Next i
                     .SheetNo = 0
@@ -456,8 +456,8 @@ Public Class frm受付状況詳細印刷
                     ' The header cells are written for the first record and again when 65000 rows
                     ' have been written. At that point output moves to sheet 1 and the row offset
                     ' restarts at zero.
-                    If i = 0 Or dblCnt = 65000 Then
-                        If dblCnt = 65000 Then
+                    If i = 0 Or dblCnt >= 65000 Then
+                        If dblCnt >= 65000 Then
                             .SheetNo = 1
                             dblCnt = 0
                         End If
@@ -589,6 +589,11 @@ Public Class frm受付状況詳細印刷
         Catch ex As Exception
 
             ErrorMSG = "印刷ﾃﾞｰﾀ作成時(MakePrintData)にエラーが発生しました(" & ex.Message & strAreaEx & ")"
+            Try
+                oBook.CloseBook(False)
+            Catch
+            End Try
+            oBook.Dispose()
 
             ret = False
 
@@ -741,7 +746,7 @@ Public Class frm受付状況詳細印刷
             SQL = SQL & " AND [種別コード] = " & gSystemMode
 
             If chk1_15.Checked Then
-                SQL = SQL & " AND ([組戻し理由] IS NOT NULL OR [組戻し理由] <> '') "
+                SQL = SQL & " AND ([組戻し理由] IS NOT NULL AND [組戻し理由] <> '') "
             End If
 
             lstWhere = New List(Of String)
@@ -1299,12 +1304,12 @@ PRINT_ERR:
         Dim shtXLS As Microsoft.Office.Interop.Excel.Worksheet
         Dim shtsXLS As Microsoft.Office.Interop.Excel.Sheets
 
+        ' From this point failures also quit Excel, since the application instance already exists.
+        On Error GoTo ERR_
         wbsXLS = xlsApp.Workbooks
         wbkXLS = wbsXLS.Open(dTempName)
         shtsXLS = wbkXLS.Worksheets
         shtXLS = CType(shtsXLS.Item(1), Microsoft.Office.Interop.Excel.Worksheet)
-        ' From this point failures also quit Excel, since the application instance already exists.
-        On Error GoTo ERR_
 
         With shtXLS
 
