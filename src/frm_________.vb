@@ -294,12 +294,12 @@ Public Class frm給付情報更新ベース
             '-----------------------------------------------------------------
             If blnSuccess Then
                 blnSuccess = updateProvisionData(lngFamilyCodes, intKeyKinds, lngHouseholder, intProgressCodes, intSettingCount, isResetHouseholder, isPersonOnlyTarget)
+                ' The result of the chunk update is dropped, so a failing household or chunk never
+                ' ends this loop. isEof is True only when the chunk query returned no rows at all, so
+                ' the loop always ends on one extra query that finds nothing past the last family
+                ' code.
+                blnSuccess = True
             End If
-            ' The result of the chunk update is dropped, so a failing household or chunk never
-            ' ends this loop. isEof is True only when the chunk query returned no rows at all, so
-            ' the loop always ends on one extra query that finds nothing past the last family
-            ' code.
-            blnSuccess = True
         Loop
 
         ' 世帯コード情報の解放
@@ -307,8 +307,8 @@ Public Class frm給付情報更新ベース
         lngFamilyCodes = Nothing
         lngHouseholder = Nothing
 
-        ' The loop only exits with blnSuccess True, so the related tables are synced after every
-        ' run that got past the count.
+        ' The loop exits with blnSuccess False only when a chunk query fails, so the related tables
+        ' are synced after every run whose chunk queries all succeeded.
         If blnSuccess Then
             blnSuccess = updateProvisionRelateData()
         End If
@@ -810,13 +810,14 @@ Public Class frm給付情報更新ベース
                     strAdditional & _
                     " WHERE " & strWhere & _
                     ";"
-                blnSuccess = gobjDB.DbExecute(strSql, ACTION_TIMEOUT_INSERT)
-                If Not blnSuccess Then
+                Dim blnPersonSuccess As Boolean = gobjDB.DbExecute(strSql, ACTION_TIMEOUT_INSERT)
+                If Not blnPersonSuccess Then
                     writeErrorLog("個人情報の更新中にエラーが発生しました。", gobjDB.エラー内容, lngFamilyCode, strSql)
                 Else
                     ' 履歴(個人単位)
                     gobjHistory.BatchTargetSavePerson(strWhere, HistoryAction.UPDATE)
                 End If
+                blnSuccess = blnSuccess AndAlso blnPersonSuccess
             End If
         End If
 
