@@ -84,6 +84,7 @@ Public Class frm引換券発送済一括更新
                 blnDBTrans = UpdateLogAll()
                 If (blnDBTrans = False) Then
                     MessageError("登録中にエラーが発生しました。" + gobjHistory.ErrorMessage)
+                    Exit Sub
                 End If
             End If
 
@@ -101,9 +102,10 @@ Public Class frm引換券発送済一括更新
 
         Catch ex As Exception
             blnDBTrans = False
+            MessageError("登録処理中にエラーが発生しました。" + ex.Message)
         Finally
             ' Exit Sub inside the Try still runs this Finally, so every early exit above, and any
-            ' exception swallowed by the Catch, ends in a rollback.
+            ' exception caught by the Catch, ends in a rollback.
             If (blnDBTrans = False) Then
                 gobjDB.DbRollbackTrans()
             End If
