@@ -341,8 +341,8 @@ ErrorHandle1:
         End If
 
         With xlsCreator
-            ' If OpenBook raises, control jumps to ErrorSave and the method returns with no
-            ' message. Later errors also go to ErrorSave, which releases the creator and raises them again.
+            ' If OpenBook raises, ErrorSave releases the creator and shows a message. Later
+            ' errors also go to ErrorSave, which releases the creator and raises them again.
             On Error GoTo ErrorSave
             .OpenBook(dTempName, "")
             blnOpened = True
@@ -640,6 +640,7 @@ ErrorSave:
         xlsCreator.Dispose()
         On Error GoTo 0
         If blnOpened Then Throw exSave
+        ShowErrorMessageCommon("印刷ﾃﾞｰﾀ用ファイルを開けません。", "印刷", Windows.Forms.MessageBoxIcon.Hand)
 
     End Sub
 
