@@ -150,7 +150,7 @@ Public Class C日付
         Return dat結果.ToString(strFormat, mFormatGG)
       End If
     End If
-    Return dat日付.ToString
+    Return Convert.ToString(dat日付)
   End Function
 
   ''' <summary>
