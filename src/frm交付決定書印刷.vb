@@ -225,7 +225,10 @@ Partial Public Class frm交付決定書印刷
 
     Private Sub 発送日記録(ByVal bln振込予定日 As Boolean)
         Dim sql As String = "UPDATE " & 受付ＤＢ物理名 & "定額給付情報 SET 支給通知書発送日 = ?" & If(bln振込予定日, ", 振込み予定日 = ?", "") & " WHERE バーコード = ? AND 種別コード = ?"
-        gobjDB.DbBeginTrans()
+        If Not gobjDB.DbBeginTrans() Then
+            ShowErrorMessageDB("トランザクションの開始でエラーが発生しました。", gobjDB.エラー内容, cTitle, MessageBoxIcon.Error)
+            Return
+        End If
         For Each p As PRINT_DATA In dPrintData
             Dim ok As Boolean = If(bln振込予定日, gobjDB.DbExecute(sql, 60, d発送日, Furikomibi, p.バーコード, gSystemMode), gobjDB.DbExecute(sql, 60, d発送日, p.バーコード, gSystemMode))
             If Not ok Then
