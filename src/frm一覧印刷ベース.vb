@@ -151,10 +151,13 @@ Public Class frm一覧印刷ベース
         End Using
         If pMode = 2 Then ファイル保存(strTemp, Me.Text & ".xls", "Excelファイル(*.xls)|*.xls") : Return
         Dim xlsApp As New Microsoft.Office.Interop.Excel.ApplicationClass
-        Dim wbkXLS As Microsoft.Office.Interop.Excel.Workbook = xlsApp.Workbooks.Open(strTemp)
-        If pMode = 1 Then xlsApp.Visible = True : wbkXLS.Worksheets.Item(1).PrintPreview() Else wbkXLS.Worksheets.Item(1).PrintOut()
-        wbkXLS.Close(True)
-        xlsApp.Quit()
+        Try
+            Dim wbkXLS As Microsoft.Office.Interop.Excel.Workbook = xlsApp.Workbooks.Open(strTemp)
+            If pMode = 1 Then xlsApp.Visible = True : wbkXLS.Worksheets.Item(1).PrintPreview() Else wbkXLS.Worksheets.Item(1).PrintOut()
+            wbkXLS.Close(True)
+        Finally
+            xlsApp.Quit()
+        End Try
     End Sub
 
     Protected Function ファイル保存(strFile As String, strName As String, strFilter As String) As Boolean
