@@ -153,6 +153,20 @@ Public Class Excel帳票Tests
     Assert.StartsWith(lng世帯 & "|氏名" & (lng世帯 * 10 + 1) & "|", 表(7))
   End Sub
 
+  <Fact> Public Sub 受付状況明細表は組み戻しを選ぶと組戻し理由のある世帯だけを書く()
+    Dim lng世帯 As Long = 世帯(4, 20000, #7/2/2024#)
+    実行("UPDATE [定額給付情報] SET [組戻し理由]='1' WHERE [世帯コード]=?", lng世帯)
+    実行("UPDATE [定額給付情報] SET [組戻し理由]='' WHERE [世帯コード]=?", 世帯(4, 20000, #7/3/2024#))
+    Dim strPath As String = 保存名("組戻し")
+    Using frm As frm受付状況詳細印刷 = 受付状況(0)
+      frm.chk1_15.Checked = True
+      frm.cmdSave.PerformClick()
+    End Using
+    Dim 表 As List(Of String) = 行(strPath)
+    Assert.StartsWith(lng世帯 & "|", 表(6))
+    Assert.Equal(7, 表.Count)
+  End Sub
+
   <Fact> Public Sub 受付状況明細表は受付状況が選ばれていなければ知らせる()
     Using frm As frm受付状況詳細印刷 = 受付状況(0)
       frm.chk1_3.Checked = False

@@ -199,6 +199,15 @@ Public Class 個別受付Tests
     Assert.Contains(strMessage, メッセージ)
   End Sub
 
+  <Fact> Public Sub 引換券再発行は支給方法のない世帯ならその旨を伝える()
+    開く(Of frm引換券発送)("引換券発送")
+    バーコード検索(世帯(新しい世帯コード(), 50, "0"))
+    応答する(DialogResult.OK)
+    Ctrl()
+    mForm.btnF08.PerformClick()
+    Assert.Equal({"支給方法が選択されていません"}, メッセージ.ToArray)
+  End Sub
+
   <Fact> Public Sub 宛名番号が数値でなければ伝える()
     開く(Of frm個別受付)()
     応答する(DialogResult.OK)

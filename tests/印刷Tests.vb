@@ -48,13 +48,15 @@ Public Class 印刷Tests
     Assert.True(CInt(値("SELECT 送付番号 FROM 定額給付情報 WHERE 世帯コード = ?", hc)) > 0)
   End Sub
 
-  <Fact>
-  Public Sub 申請書_発送日が空なら印刷しない()
+  <Theory>
+  <InlineData("", "発送日が入力されていません")>
+  <InlineData("2020", "入力された日付が正しくありません")>
+  Public Sub 申請書_発送日が空か日付でなければ印刷しない(str発送日 As String, strMessage As String)
     Dim f = 申請書画面()
-    f.txt発送日.Text = ""
+    f.txt発送日.Text = str発送日
     Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
     f.Close()
-    Assert.Equal({"発送日が入力されていません"}, msgs)
+    Assert.Equal({strMessage}, msgs)
   End Sub
 
   <Fact>
