@@ -85,7 +85,7 @@ Public Class C日付
     End If
 
     Try
-      With DirectCast(datValue, DateTime)
+      With datValue
         Dim str書式日付 As String = .ToString(strFormat, mFormatJP)
 
         '不明な日付の代わり
