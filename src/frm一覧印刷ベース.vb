@@ -6,9 +6,9 @@ Public Class frm一覧印刷ベース
 
     ''' <summary>選べる状態フラグと、その状態の期間を見る日付の列。</summary>
     Private Shared ReadOnly 状態一覧 As New Dictionary(Of Integer, String()) From {
-        {1, {"申請書発送済み", "発送日"}}, {4, {"受付済み", "受付日"}}, {5, {"審査OK", "審査日"}},
-        {6, {"口座情報入力済み", "口座情報登録日"}}, {7, {"振込データ作成済み", "振込み日"}}, {8, {"支給完了", "振込み日"}},
-        {10, {"返金対象", "返金対象登録日"}}, {18, {"返金済み", "返金日"}}, {50, {"引換券発送済み", "支給通知書発送日"}}}
+        {ProgressCode.申請書発送済, {"申請書発送済み", "発送日"}}, {ProgressCode.受付P, {"受付済み", "受付日"}}, {ProgressCode.審査P, {"審査OK", "審査日"}},
+        {ProgressCode.口座登録P, {"口座情報入力済み", "口座情報登録日"}}, {ProgressCode.振込データ作成P, {"振込データ作成済み", "振込み日"}}, {ProgressCode.振込P, {"支給完了", "振込み日"}},
+        {ProgressCode.返金対象P, {"返金対象", "返金対象登録日"}}, {ProgressCode.返金済P, {"返金済み", "返金日"}}, {ProgressCode.引換券発送, {"引換券発送済み", "支給通知書発送日"}}}
 
     Friend txt日付開始 As New TextBox, txt日付終了 As New TextBox
     Friend cmb受付場所 As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}

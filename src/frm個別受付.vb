@@ -249,7 +249,7 @@ Partial Public Class frm個別受付
     Private Sub doSearch_ShowDataProgressView()
         clearProgressShow(tbpProgressShow)
         Dim strName As String
-        Select Case CType(m進捗状況I, ProgressCode)
+        Select Case m進捗状況I
             Case ProgressCode.申請書発送済, ProgressCode.再発送P : strName = "Post"
             Case ProgressCode.返戻P : strName = "Return"
             Case ProgressCode.受付P : strName = "Accept"

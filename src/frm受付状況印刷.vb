@@ -3,6 +3,6 @@ Public Class frm受付状況印刷
     Inherits frm一覧印刷ベース
 
     Public Sub New()
-        MyBase.New("受付状況一覧", "受付日", 4, 5, 6, 7, 8, 50)
+        MyBase.New("受付状況一覧", "受付日", ProgressCode.受付P, ProgressCode.審査P, ProgressCode.口座登録P, ProgressCode.振込データ作成P, ProgressCode.振込P, ProgressCode.引換券発送)
     End Sub
 End Class

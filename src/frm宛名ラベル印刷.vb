@@ -3,7 +3,7 @@ Public Class frm宛名ラベル印刷
     Inherits frm一覧印刷ベース
 
     Public Sub New()
-        MyBase.New("宛名ラベル印刷", "発送日", 1, 4, 5, 6, 50)
+        MyBase.New("宛名ラベル印刷", "発送日", ProgressCode.申請書発送済, ProgressCode.受付P, ProgressCode.審査P, ProgressCode.口座登録P, ProgressCode.引換券発送)
     End Sub
 
     Protected Overrides ReadOnly Property 抽出列 As String

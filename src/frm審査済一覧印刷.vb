@@ -3,7 +3,7 @@ Public Class frm審査済一覧印刷
     Inherits frm一覧印刷ベース
 
     Public Sub New()
-        MyBase.New("審査済一覧", "審査日", 5)
+        MyBase.New("審査済一覧", "審査日", ProgressCode.審査P)
     End Sub
 
     Protected Overrides ReadOnly Property 抽出列 As String

@@ -9,7 +9,7 @@ Public Class frm振込データ出力
     Private d振込予定日 As Date
 
     Public Sub New()
-        MyBase.New("振込データ出力", "口座情報登録日", 6)
+        MyBase.New("振込データ出力", "口座情報登録日", ProgressCode.口座登録P)
         cmdSave.Text = "振込データ出力"
         pnl条件.Controls.AddRange(New Control() {New Label With {.Text = "振込予定日", .AutoSize = True}, txt振込予定日})
     End Sub

@@ -132,8 +132,8 @@ Partial Public Class frm支給状況印刷
 
     Private Function SetJoutai(ByVal int状態フラグ As Integer) As String
         Select Case int状態フラグ
-            Case 50 : Return chk1_3_1.Text
-            Case 52 : Return chk1_3_2.Text
+            Case ProgressCode.引換券発送 : Return chk1_3_1.Text
+            Case ProgressCode.引換券未発送 : Return chk1_3_2.Text
         End Select
         Return chk1_3_3.Text
     End Function

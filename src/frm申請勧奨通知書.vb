@@ -3,6 +3,6 @@ Public Class frm申請勧奨通知書
     Inherits frm通知書印刷ベース
 
     Public Sub New()
-        MyBase.New("申請勧奨通知書", 1, "勧奨通知送付日")
+        MyBase.New("申請勧奨通知書", ProgressCode.申請書発送済, "勧奨通知送付日")
     End Sub
 End Class

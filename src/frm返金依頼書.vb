@@ -3,6 +3,6 @@ Public Class frm返金依頼書
     Inherits frm通知書印刷ベース
 
     Public Sub New()
-        MyBase.New("返金依頼書", 10, "返金依頼書発送日")
+        MyBase.New("返金依頼書", ProgressCode.返金対象P, "返金依頼書発送日")
     End Sub
 End Class

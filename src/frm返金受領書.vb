@@ -3,6 +3,6 @@ Public Class frm返金受領書
     Inherits frm通知書印刷ベース
 
     Public Sub New()
-        MyBase.New("返金受領書", 18, "返金受領書発送日")
+        MyBase.New("返金受領書", ProgressCode.返金済P, "返金受領書発送日")
     End Sub
 End Class
