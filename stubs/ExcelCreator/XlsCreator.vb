@@ -151,8 +151,7 @@ Namespace ExcelCreator
         End Property
 
         Friend Function GetRow(ByVal row As Integer) As IRow
-            Dim r As IRow = Sheet.GetRow(row)
-            Return If(r, Sheet.CreateRow(row))
+            Return If(Sheet.GetRow(row), Sheet.CreateRow(row))
         End Function
 
         Friend Function GetCell(ByVal col As Integer, ByVal row As Integer) As ICell
