@@ -558,9 +558,10 @@ Partial Public Class frm申請書印刷
 
                                 Else
 
-                                    ' Later lines of the household start at i7. Indexes past the
-                                    ' last entry of 氏名 still write one empty column per person
-                                    ' item, so every line has the same number of columns.
+                                    ' Each later line of the household starts at i7 and moves i7
+                                    ' past the persons it wrote. Indexes past the last entry of
+                                    ' 氏名 still write one empty column per person item, so every
+                                    ' line has the same number of columns.
                                     For i1 = i7 To i7 + (CSV最大人数 + i6) - 1
 
                                         If i1 <= dPrintData(j).氏名.GetUpperBound(0) Then
@@ -579,6 +580,7 @@ Partial Public Class frm申請書印刷
                                         End If
 
                                     Next
+                                    i7 = i1
                                 End If
 
                             Case 14

@@ -50,61 +50,61 @@ Partial Public Class frm申請書印刷
         a_SQLstr = a_SQLstr & ",金融機関名,口座種目,口座番号,口座名義人"
         a_SQLstr = a_SQLstr & ",記号番号"
         a_SQLstr = a_SQLstr & ")"
-        a_SQLstr = a_SQLstr & " VALUES ( '" & dPrintData(ix).バーコード    '01
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).バーコード    '02
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.市区町村名          'a
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.市区町村長氏名      'b
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.市区町村長役職      'b2
+        a_SQLstr = a_SQLstr & " VALUES ( '" & EscapeSql(dPrintData(ix).バーコード)    '01
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).バーコード)    '02
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.市区町村名)          'a
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.市区町村長氏名)      'b
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.市区町村長役職)      'b2
         a_SQLstr = a_SQLstr & "','" '世帯コード              'b3
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).カスタマーバーコード        'c
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).郵便番号        'd
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所1        'e
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所2        'f
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所3        'f1
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所4        'f2
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付額計       'g
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.申請期限日          'h
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).発送日        'i
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).カスタマーバーコード)        'c
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).郵便番号)        'd
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所1)        'e
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所2)        'f
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所3)        'f1
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所4)        'f2
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付額計)       'g
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.申請期限日)          'h
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).発送日)        'i
         If gSystemMode = 0 Then
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).基準額計
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).加算対象数
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).基準額計)
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).加算対象数)
         End If
 
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付対象数
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付対象数)
 
         Dim cnt As Integer
         For cnt = 0 To PMaxCnt + DaihyoCnt - 1
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).氏名(cnt)                  'j
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).カナ氏名(cnt)              'j-1
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).続柄(cnt)                  'k
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).生年月日(cnt)                'l
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).性別(cnt)                  'l
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付額(cnt)                'm
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).年齢(cnt)                  'n
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).氏名(cnt))                  'j
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).カナ氏名(cnt))              'j-1
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).続柄(cnt))                  'k
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).生年月日(cnt))                'l
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).性別(cnt))                  'l
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付額(cnt))                'm
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).年齢(cnt))                  'n
 
             If gSystemMode = 0 Then
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).加算対象番号(cnt).Trim
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).加算対象番号(cnt).Trim)
                 a_SQLstr = a_SQLstr & "','" & ChrW(&H3000)
             End If
             If gSystemMode = 1 Then
             End If
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).個人国籍区分(cnt)
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).個人番号(cnt)
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).個人国籍区分(cnt))
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).個人番号(cnt))
         Next
 
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.問合せ先
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.問合せ先電話
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付氏名1
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付氏名2
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付氏名3
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所コード
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.問合せ先)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.問合せ先電話)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).送付氏名1)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).送付氏名2)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).送付氏名3)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所コード)
 
         Dim MTitle As String
         MTitle = String.Empty
         MTitle = ModeDocumentText
-        a_SQLstr = a_SQLstr & "','" & MTitle
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(MTitle)
         If chkFubi.Checked Or chkKumi.Checked Then
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).不備理由内容
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).不備理由内容)
         Else
             a_SQLstr = a_SQLstr & "','"
         End If
@@ -114,13 +114,13 @@ Partial Public Class frm申請書印刷
             a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付番号 & "'"
         End If
         a_SQLstr = a_SQLstr & "," & ixP
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).代表者番号 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).重複対象 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).銀行名 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).支店名 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座番号 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座名義人 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座種別コード & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).代表者番号) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).重複対象) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).銀行名) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).支店名) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座番号) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座名義人) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座種別コード) & "'"
         a_SQLstr = a_SQLstr & " )"
         '==================================================================================================================
         Return a_SQLstr
@@ -166,15 +166,15 @@ Partial Public Class frm申請書印刷
         a_SQLstr = a_SQLstr & ",金融機関名,口座種目,口座番号,口座名義人"
         a_SQLstr = a_SQLstr & ",記号番号"
         a_SQLstr = a_SQLstr & ")"
-        a_SQLstr = a_SQLstr & " VALUES ( '" & dPrintData(ix).バーコード    '01
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).バーコード    '02
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).発送日        'i
+        a_SQLstr = a_SQLstr & " VALUES ( '" & EscapeSql(dPrintData(ix).バーコード)    '01
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).バーコード)    '02
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).発送日)        'i
         If gSystemMode = 0 Then
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).基準額計
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).加算対象数
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).基準額計)
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).加算対象数)
         End If
 
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付対象数
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付対象数)
 
         Dim cnt As Integer
         For cnt = PDRow To PDRow + PMaxCnt - 1
@@ -195,36 +195,36 @@ Partial Public Class frm申請書印刷
                 a_SQLstr = a_SQLstr & "','"
                 a_SQLstr = a_SQLstr & "','"
             Else
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).氏名(cnt)            'j
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).カナ氏名(cnt)              'j-1
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).続柄(cnt)            'k
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).生年月日(cnt)          'l
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).性別(cnt)          'l
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付額(cnt)           'm
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).年齢(cnt)            'n
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).氏名(cnt))            'j
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).カナ氏名(cnt))              'j-1
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).続柄(cnt))            'k
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).生年月日(cnt))          'l
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).性別(cnt))          'l
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付額(cnt))           'm
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).年齢(cnt))            'n
 
                 If gSystemMode = 0 Then
-                    a_SQLstr = a_SQLstr & "','" & dPrintData(ix).加算対象番号(cnt).Trim
+                    a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).加算対象番号(cnt).Trim)
                     a_SQLstr = a_SQLstr & "','" & ChrW(&H3000)
                 End If
                 If gSystemMode = 1 Then
                 End If
 
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).個人国籍区分(cnt)
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).個人番号(cnt)
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).個人国籍区分(cnt))
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).個人番号(cnt))
             End If
         Next
 
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.問合せ先
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.問合せ先電話
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所コード
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.問合せ先)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.問合せ先電話)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所コード)
 
         Dim MTitle As String
         MTitle = String.Empty
         MTitle = ModeDocumentText
-        a_SQLstr = a_SQLstr & "','" & MTitle
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(MTitle)
         If chkFubi.Checked Or chkKumi.Checked Then
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).不備理由内容
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).不備理由内容)
         Else
             a_SQLstr = a_SQLstr & "','"
         End If
@@ -234,13 +234,13 @@ Partial Public Class frm申請書印刷
             a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付番号 & "'"
         End If
         a_SQLstr = a_SQLstr & "," & ixP
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).代表者番号 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).重複対象 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).銀行名 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).支店名 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座番号 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座名義人 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座種別コード & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).代表者番号) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).重複対象) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).銀行名) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).支店名) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座番号) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座名義人) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座種別コード) & "'"
         a_SQLstr = a_SQLstr & " )"
 
         Return a_SQLstr
@@ -289,62 +289,62 @@ Partial Public Class frm申請書印刷
         a_SQLstr = a_SQLstr & ",金融機関名,口座種目,口座番号,口座名義人"
         a_SQLstr = a_SQLstr & ",記号番号"
         a_SQLstr = a_SQLstr & ")"
-        a_SQLstr = a_SQLstr & " VALUES ( '" & dPrintData(ix).バーコード    '01
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).バーコード    '02
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.市区町村名          'a
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.市区町村長氏名      'b
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.市区町村長役職      'b2
+        a_SQLstr = a_SQLstr & " VALUES ( '" & EscapeSql(dPrintData(ix).バーコード)    '01
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).バーコード)    '02
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.市区町村名)          'a
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.市区町村長氏名)      'b
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.市区町村長役職)      'b2
         a_SQLstr = a_SQLstr & "','" '世帯コード              'b3
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).カスタマーバーコード        'c
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).郵便番号        'd
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所1        'e
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所2        'f
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所3        'f1
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所4        'f2
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付額計       'g
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.申請期限日          'h
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).発送日        'i
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).カスタマーバーコード)        'c
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).郵便番号)        'd
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所1)        'e
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所2)        'f
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所3)        'f1
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所4)        'f2
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付額計)       'g
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.申請期限日)          'h
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).発送日)        'i
         If gSystemMode = 0 Then
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).基準額計
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).加算対象数
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).基準額計)
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).加算対象数)
         End If
 
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付対象数
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付対象数)
 
         Dim cnt As Integer
         For cnt = 0 To 14 '0~14
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).氏名(cnt)                 'j
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).カナ氏名(cnt)              'j-1
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).続柄(cnt)                  'k
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).生年月日(cnt)                'l
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).性別(cnt)                'l
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).給付額(cnt)                'm
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).年齢(cnt)                  'n
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).氏名(cnt))                 'j
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).カナ氏名(cnt))              'j-1
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).続柄(cnt))                  'k
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).生年月日(cnt))                'l
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).性別(cnt))                'l
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).給付額(cnt))                'm
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).年齢(cnt))                  'n
 
             If gSystemMode = 0 Then
-                a_SQLstr = a_SQLstr & "','" & dPrintData(ix).加算対象番号(cnt).Trim
+                a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).加算対象番号(cnt).Trim)
                 a_SQLstr = a_SQLstr & "','" & ChrW(&H3000)
             End If
             If gSystemMode = 1 Then
             End If
 
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).個人国籍区分(cnt)
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).個人番号(cnt)
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).個人国籍区分(cnt))
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).個人番号(cnt))
         Next
 
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.問合せ先
-        a_SQLstr = a_SQLstr & "','" & dJititaiData.問合せ先電話
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付氏名1
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付氏名2
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付氏名3
-        a_SQLstr = a_SQLstr & "','" & dPrintData(ix).住所コード
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.問合せ先)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dJititaiData.問合せ先電話)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).送付氏名1)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).送付氏名2)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).送付氏名3)
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).住所コード)
 
         Dim MTitle As String
         MTitle = String.Empty
         MTitle = ModeDocumentText
-        a_SQLstr = a_SQLstr & "','" & MTitle
+        a_SQLstr = a_SQLstr & "','" & EscapeSql(MTitle)
         If chkFubi.Checked Or chkKumi.Checked Then
-            a_SQLstr = a_SQLstr & "','" & dPrintData(ix).不備理由内容
+            a_SQLstr = a_SQLstr & "','" & EscapeSql(dPrintData(ix).不備理由内容)
         Else
             a_SQLstr = a_SQLstr & "','"
         End If
@@ -354,13 +354,13 @@ Partial Public Class frm申請書印刷
             a_SQLstr = a_SQLstr & "','" & dPrintData(ix).送付番号 & "'"
         End If
         a_SQLstr = a_SQLstr & ",1" 'ページ
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).代表者番号 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).重複対象 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).銀行名 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).支店名 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座番号 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座名義人 & "'"
-        a_SQLstr = a_SQLstr & ",'" & dPrintData(ix).口座種別コード & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).代表者番号) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).重複対象) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).銀行名) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).支店名) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座番号) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座名義人) & "'"
+        a_SQLstr = a_SQLstr & ",'" & EscapeSql(dPrintData(ix).口座種別コード) & "'"
         a_SQLstr = a_SQLstr & " )"
         '==================================================================================================================
         Return a_SQLstr

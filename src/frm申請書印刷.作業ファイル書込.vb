@@ -97,8 +97,10 @@ Partial Public Class frm申請書印刷
             wLCnt(4) = 500000
             wLCnt(5) = 600000
         End If
-        ' The 文字数超過 range starts at 700000 for every municipality and mode.
+        ' The 文字数超過 range starts at 700000, or at 900000 for 上尾市 in mode 0, where slot 2
+        ' already starts at 700000.
         wLCnt(6) = 700000
+        If dJititaiData.市区町村名 = "上尾市" And gSystemMode = 0 Then wLCnt(6) = 900000
 
         '12/24 ADD START
         If chkADD.Checked Then

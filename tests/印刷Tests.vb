@@ -19,6 +19,23 @@ Public Class 印刷Tests
     Return bc
   End Function
 
+  ''' <summary>Adds persons 3 to 人数, each a target named 印刷　N, to the household.</summary>
+  Private Shared Sub 世帯員(世帯コード As Long, 人数 As Integer)
+    For i As Integer = 2 To 人数 - 1
+      実行("INSERT INTO PremJ.個人情報 (個人番号,世帯コード,国籍区分,住民区分,漢字氏名,カナ氏名,生年月日,性別,続柄コード,続柄名,定額給付額区分,臨給表示順) VALUES (?,?,0,'0',?,'ﾃｽﾄ','20000101','1','03','子','1',?)", 世帯コード * 100 + i, 世帯コード, "印刷　" & i, CStr(i + 1))
+    Next
+  End Sub
+
+  ''' <summary>Runs 操作 with 市区町村名 as the municipality (項目名 A1, キー１ 1).</summary>
+  Private Shared Sub 自治体で(市区町村名 As String, 操作 As Action)
+    実行("UPDATE 項目名 SET 翻訳１ = ? WHERE 項目種別コード = 'A1' AND キー１ = '1'", 市区町村名)
+    Try
+      操作()
+    Finally
+      実行("UPDATE 項目名 SET 翻訳１ = 'サンプル市' WHERE 項目種別コード = 'A1' AND キー１ = '1'")
+    End Try
+  End Sub
+
   Private Shared Function 作業ファイル行数(表 As String, バーコード As String) As Long
     Dim con As New ADODB.Connection
     con.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(My.Application.Info.DirectoryPath, "給付金印刷.mdb"))
@@ -46,6 +63,41 @@ Public Class 印刷Tests
     Assert.Contains(Access.Application.Printed.Skip(n), Function(l) l.StartsWith("申請書_世帯" & vbTab & "print"))
     Assert.Equal(Today, CDate(値("SELECT 発送日 FROM 定額給付情報 WHERE 世帯コード = ?", hc)))
     Assert.True(CInt(値("SELECT 送付番号 FROM 定額給付情報 WHERE 世帯コード = ?", hc)) > 0)
+  End Sub
+
+  <Theory>
+  <InlineData(2)>
+  <InlineData(17)>
+  Public Sub 申請書_上尾市は引用符のある氏名も頁ごとに作業ファイルに書く(人数 As Integer)
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 1)
+    世帯員(hc, 人数)
+    実行("UPDATE PremJ.個人情報 SET 漢字氏名 = CONCAT('O''NEIL　', 個人番号), 現住所１ = 'O''NEIL町1番' WHERE 世帯コード = ?", hc)
+    自治体で("上尾市", Sub()
+                      Dim f = 申請書画面()
+                      f.chk1_4.Checked = True
+                      Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+                      f.Close()
+                      Assert.Empty(msgs)
+                    End Sub)
+    Assert.Equal(If(人数 > 16, 2L, 1L), 作業ファイル行数("申請書", bc))
+  End Sub
+
+  <Fact>
+  Public Sub 申請書_CSVは3行目以降の世帯員も書く()
+    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 1)
+    世帯員(hc, 12)
+    自治体で("富士宮市", Sub()
+                       Dim f = 申請書画面()
+                       f.chk1_4.Checked = True
+                       f.chkCSV.Checked = True
+                       Dim msgs = 応答して実行(Sub() f.cmdPrint.PerformClick())
+                       f.Close()
+                       Assert.Equal("申請書用CSVファイルを出力しました", msgs(0))
+                     End Sub)
+    Dim csv As String = IO.File.ReadAllText(IO.Path.Combine(My.Application.Info.DirectoryPath, "臨時福祉給付金申請書.CSV"))
+    For i As Integer = 2 To 11
+      Assert.Contains("印刷　" & i & vbTab, csv)
+    Next
   End Sub
 
   <Theory>
