@@ -28,11 +28,13 @@ Public Class 印刷Tests
 
   ''' <summary>Runs 操作 with 市区町村名 as the municipality (項目名 A1, キー１ 1).</summary>
   Private Shared Sub 自治体で(市区町村名 As String, 操作 As Action)
-    実行("UPDATE 項目名 SET 翻訳１ = ? WHERE 項目種別コード = 'A1' AND キー１ = '1'", 市区町村名)
+    Const 更新 As String = "UPDATE 項目名 SET 翻訳１ = ? WHERE 項目種別コード = 'A1' AND キー１ = '1'"
+    Dim 元の名 As Object = 値("SELECT 翻訳１ FROM 項目名 WHERE 項目種別コード = 'A1' AND キー１ = '1'")
+    実行(更新, 市区町村名)
     Try
       操作()
     Finally
-      実行("UPDATE 項目名 SET 翻訳１ = 'サンプル市' WHERE 項目種別コード = 'A1' AND キー１ = '1'")
+      実行(更新, 元の名)
     End Try
   End Sub
 
@@ -84,7 +86,8 @@ Public Class 印刷Tests
 
   <Fact>
   Public Sub 申請書_CSVは3行目以降の世帯員も書く()
-    Dim hc As Long = 新しい世帯コード(), bc As String = 世帯(hc, 1)
+    Dim hc As Long = 新しい世帯コード()
+    世帯(hc, 1)
     世帯員(hc, 12)
     自治体で("富士宮市", Sub()
                        Dim f = 申請書画面()
